@@ -308,4 +308,13 @@ Partial Public Class Form4
 
     End Sub
 
+    ' 地形繪圖: the chart's harbour and contour lines on the picture box.
+    Private Sub Plot_Click(sender As Object, e As EventArgs) Handles Plot.Click
+        g.Clear(PictureBox1.BackColor)
+        ContourLayoutPlot()
+    End Sub
+
+    Private Sub ContourLayoutPlot()
+        PlotChartLines(g, Mapname, layoutline, layout_dki, contourline, contour_dki)
+    End Sub
 End Class

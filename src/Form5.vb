@@ -1696,4 +1696,13 @@ L1:         Next k
 
     End Sub
 
+    ' 地形繪圖: the chart's harbour and contour lines on the picture box.
+    Private Sub MapPlot_Click(sender As Object, e As EventArgs)
+        g.Clear(PictureBox1.BackColor)
+        ContourLayoutPlot()
+    End Sub
+
+    Private Sub ContourLayoutPlot()
+        PlotChartLines(g, Mapname, layoutline, layout_dki, contourline, contour_dki)
+    End Sub
 End Class
