@@ -356,8 +356,9 @@ retry2:
             End If
             tb_number.Text = dki
         Next i
-        ' Quay depths are kept as contour 0, both in memory and in the _0.contour file. DataSave
-        ' lists contour_dki only from index 1, so this count is not written to the chart file.
+        ' Quay depths are kept as contour 0, both in memory and in the _0.contour file, positive
+        ' as in the other contour files. DataSave lists contour_dki only from index 1, so this
+        ' count is not written to the chart file.
         contour_dki(0) = dki
         str = lay
         fname6 = Mapname + "_0.contour"
@@ -365,7 +366,7 @@ retry2:
         For i = 1 To dki
             x2_q = x_quaydepth(lay, i)
             y2_q = y_quaydepth(lay, i)
-            z2_q = z_quaydepth(lay, i)
+            z2_q = -z_quaydepth(lay, i)
             x_contour(0, i) = x2_q
             y_contour(0, i) = y2_q
             z_contour(0, i) = z2_q

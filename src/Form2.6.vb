@@ -200,7 +200,8 @@ Partial Public Class Form2
         FileClose(2)
 
         If procedure = 11 Then
-
+            ' Asked once for each line drawn, so a later 任意點水深 reaches the grid below.
+            procedure = 0
             str = InputBox("是否繼續執行邊界節點及碼頭水深", "是：1 否：0", 0)
             If str = "" Or Len(Trim(str)) = 0 Then
                 If MsgBox("未輸入資料，是否結束？", vbYesNo + vbQuestion, "結束詢問") = vbYes Then

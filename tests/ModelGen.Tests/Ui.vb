@@ -16,6 +16,12 @@ Public Module Ui
         End Get
     End Property
 
+    ''' <summary>A new start of the program: a new menu with new step forms.</summary>
+    Public Function Restart() As Global.ModelGen.Form1
+        Global.ModelGen.My.MyProject.Forms.Form1.Dispose()
+        Return Menu
+    End Function
+
     ''' <summary>A fresh working directory, as each run of the program starts in one.</summary>
     Public Function NewWorkDir() As String
         Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "modelgen-" & Guid.NewGuid().ToString("N"))

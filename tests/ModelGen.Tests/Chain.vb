@@ -1,0 +1,87 @@
+''' <summary>
+''' The small chart that every step works on, made as a user makes it: a 400 x 300 image, one
+''' harbour line from the top edge to the bottom edge at x = 280..300, a square breakwater
+''' (layout line 2), two contours (10 m at x = 60, 6 m at x = 210) and the grid depths.
+''' </summary>
+Public Module Chain
+    Public Const Map As String = "h/h"
+
+    Public Sub SetBoxes(form As Form, ParamArray pairs() As String)
+        For k = 0 To pairs.Length - 1 Step 2
+            form.Controls.Find(pairs(k), True)(0).Text = pairs(k + 1)
+        Next
+    End Sub
+
+    Public Function Box(form As Form, name As String) As String
+        Return form.Controls.Find(name, True)(0).Text
+    End Function
+
+    Public Function Lines(suffix As String) As String()
+        Return IO.File.ReadAllLines(Map & suffix)
+    End Function
+
+    ''' <summary>Step 1, 確定 with answer 1: a new case with its .chart.</summary>
+    Public Function NewChart() As Global.ModelGen.Form2
+        NewWorkDir()
+        Dim menu = Restart()
+        menu.Show()
+        Press(menu, "SeaMap")
+        Dim f = menu.Form_SeaMap
+        Using bmp As New Bitmap(400, 300)
+            bmp.Save("h.png", Imaging.ImageFormat.Png)
+        End Using
+        SetBoxes(f, "Fname", "h.png", "Map", Map, "Folder", "h", "ScreenX", "400", "ScreenY", "300",
+                 "Xlength", "400", "Ylength", "300", "GridY", "7")
+        Press(f, "Button1", "1", "0")
+        Return f
+    End Function
+
+    ''' <summary>Clicks a line of points after the right click and the double start click.</summary>
+    Public Sub DrawLine(f As Form, points(,) As Integer, Optional depths() As String = Nothing, Optional after() As String = Nothing)
+        ClickPicture(f, 10, 10, MouseButtons.Right, {"OK"})
+        ClickPicture(f, points(0, 0), points(0, 1))
+        For k = 0 To points.GetLength(0) - 1
+            Dim replies = If(depths Is Nothing, {}, {"Yes", depths(k)})
+            ClickPicture(f, points(k, 0), points(k, 1), , replies.Concat(If(after, {})).ToArray())
+        Next
+    End Sub
+
+    ''' <summary>港形 (or 港形追加 as line 1) with three points, then 單項確定 with 2 quay nodes per segment.</summary>
+    Public Sub HarbourLine(f As Form, Optional append As Boolean = False)
+        If append Then Press(f, "Harborappend", "1", "OK") Else Press(f, "Harbornew", "OK")
+        DrawLine(f, {{300, 0}, {280, 150}, {300, 300}}, {"5", "8", "5"})
+        Press(f, "Endd", "1", "OK", "1", "2", "2", "OK", "OK", "1", "2", "2", "OK")
+    End Sub
+
+    ''' <summary>港形追加 of line 2, a square breakwater, with its quay nodes at the corners.</summary>
+    Public Sub Breakwater(f As Form)
+        Press(f, "Harborappend", "2", "OK")
+        DrawLine(f, {{150, 100}, {150, 200}, {220, 200}, {220, 100}, {150, 100}}, {"4", "4", "4", "4", "4"})
+        Press(f, "Endd", "1", "OK", "2", "0", "0", "0", "0", "OK")
+    End Sub
+
+    ''' <summary>等深線 of one depth along x, closed with 單項確定.</summary>
+    Public Sub Contour(f As Form, depth As String, x As Integer)
+        Press(f, "Contour_new", depth, "OK")
+        DrawLine(f, {{x, 5}, {x, 100}, {x, 200}, {x, 295}})
+        Press(f, "Endd")
+    End Sub
+
+    ''' <summary>3.格點水深製作: start depth 12 m, ratio 0.2, cut-off 2.</summary>
+    Public Sub GridDepths(f As Form)
+        Press(f, "Grid", "1", "1", "0", "12", "0.2", "2")
+    End Sub
+
+    ''' <summary>The whole of step 1 in the order that the form's buttons allow.</summary>
+    Public Function Step1() As Global.ModelGen.Form2
+        Dim f = NewChart()
+        Contour(f, "10", 60)
+        Contour(f, "6", 210)
+        HarbourLine(f, append:=True)
+        GridDepths(f)
+        Press(f, "All_end")
+        Breakwater(f)
+        Press(f, "All_end")
+        Return f
+    End Function
+End Module

@@ -1,0 +1,121 @@
+''' <summary>Step 1, Form2: the chart, harbour lines, quay nodes and depths, contours and grid.</summary>
+<TestFixture, Apartment(Threading.ApartmentState.STA)>
+Public Class SeaMapTests
+    <Test>
+    Public Sub NewCaseWritesTheChartAndReloadReadsItBackWithTheGrid()
+        Dim f = NewChart()
+        Assert.That(Lines(".chart"), [Is].EqualTo({"400,x_length", "300,y_length", "400,crtx", "300,crty", "7,NyGrid",
+                                                  "0,depStart", "0,layoutline", "0,contourline"}))
+        IO.File.WriteAllLines(Map & ".chart", {"400,x", "300,y", "400,c", "300,c", "7,N", "12,d", "0,l", "0,c"})
+        IO.File.WriteAllLines(Map & ".grid", Enumerable.Range(0, 42).Select(Function(k) $"{k \ 7 + 1},{k Mod 7 + 1},-{k},GridDepth"))
+        Press(f, "Button1", "0", "1")
+        Assert.That(Box(f, "GridX"), [Is].EqualTo("6"))
+        Assert.That(Box(f, "tb_depStart"), [Is].EqualTo("12"))
+        Assert.That(f.Depth(2, 3), [Is].EqualTo(-9))
+    End Sub
+
+    <Test>
+    Public Sub HarbourLineThenEnddWritesLayoutQuayNodesAndQuayDepths()
+        Dim f = NewChart()
+        HarbourLine(f)
+        Assert.That(Lines("_1.layout"), [Is].EqualTo({"300,0,-5,1", "280,150,-8,2", "300,300,-5,3"}))
+        Assert.That(Lines(".chart"), Has.Member("1,layoutline").And.Member("3,layout_dki(1)").And.Member("7,quaynode_dki(1)"))
+        Assert.That(Lines("_1.quaynode"), [Is].EqualTo({"300,0,-5,1", "293,50,-6,2", "287,100,-7,3", "280,150,-8,4",
+                                                       "287,200,-7,5", "293,250,-6,6", "300,300,-5,7"}))
+        ' The quay depths are a contour: depths positive, as the contour files have them.
+        Assert.That(Lines("_0.contour")(1), [Is].EqualTo("293,50,6,2"))
+    End Sub
+
+    <Test>
+    Public Sub QuayButtonsWorkOnTheirOwn()
+        Dim f = NewChart()
+        HarbourLine(f)
+        Press(f, "tb_quayNode", "OK", "1", "0", "1", "OK")
+        Assert.That(Lines("_1.quaynode"), [Is].EqualTo({"300,0,-5,1", "280,150,-8,2", "290,225,-6.5,3", "300,300,-5,4"}))
+        Assert.That(Lines(".chart"), Has.Member("4,quaynode_dki(1)"))
+        Press(f, "tb_quayDepth", "OK", "1", "1", "0", "OK")
+        Assert.That(Lines("_0.contour"), [Is].EqualTo({"300,0,5,1", "290,75,6.5,2", "280,150,8,3", "300,300,5,4"}))
+    End Sub
+
+    <Test>
+    Public Sub AppendAndRepairHarbourLines()
+        Dim f = Step1()
+        Assert.That(Lines("_2.layout"), [Is].EqualTo({"150,100,-4,1", "150,200,-4,2", "220,200,-4,3", "220,100,-4,4", "150,100,-4,5"}))
+        Assert.That(Lines(".chart"), Has.Member("2,layoutline").And.Member("5,layout_dki(2)").And.Member("5,quaynode_dki(2)"))
+        Press(f, "Harborrepair", "2", "OK")
+        DrawLine(f, {{150, 100}, {200, 150}, {150, 100}}, {"3", "3", "3"}, {"OK"})
+        Press(f, "Endd", "0")
+        Assert.That(Lines("_2.layout"), [Is].EqualTo({"150,100,-3,1", "200,150,-3,2", "150,100,-3,3"}))
+        Assert.That(Lines(".chart"), Has.Member("2,layoutline").And.Member("3,layout_dki(2)"))
+    End Sub
+
+    <Test>
+    Public Sub ContoursNewAppendAndRepair()
+        Dim f = Step1()
+        Assert.That(Lines("_1.contour"), [Is].EqualTo({"60,5,10,1", "60,100,10,2", "60,200,10,3", "60,295,10,4"}))
+        Assert.That(Lines("_2.contour")(0), [Is].EqualTo("210,5,6,1"))
+        Assert.That(Lines(".chart"), Has.Member("2,contourline").And.Member("4,contour_dki(2)"))
+        Press(f, "Contour_append", "OK", "3", "8", "OK")
+        DrawLine(f, {{120, 5}, {120, 295}})
+        Press(f, "Endd")
+        Assert.That(Lines("_3.contour"), [Is].EqualTo({"120,5,8,1", "120,295,8,2"}))
+        Assert.That(Lines(".chart"), Has.Member("3,contourline").And.Member("2,contour_dki(3)"))
+        Press(f, "Contour_repair", "OK", "1", "11", "OK")
+        DrawLine(f, {{40, 5}, {40, 295}})
+        Press(f, "Endd")
+        Assert.That(Lines("_1.contour"), [Is].EqualTo({"40,5,11,1", "40,295,11,2"}))
+        Assert.That(Lines(".chart"), Has.Member("2,contour_dki(1)"))
+    End Sub
+
+    <Test>
+    Public Sub AllEndSavesTheChart()
+        Dim f = Step1()
+        IO.File.Delete(Map & ".chart")
+        Press(f, "All_end")
+        Assert.That(Lines(".chart"), Has.Member("2,layoutline").And.Member("2,contourline"))
+        Assert.That(Box(f, "tb_layoutline"), [Is].EqualTo("2"))
+    End Sub
+
+    <Test>
+    Public Sub GridDepthsFollowTheNearestContours()
+        Step1()
+        Dim grid = Lines(".grid")
+        Assert.That(grid, Has.Length.EqualTo(6 * 7))
+        ' Columns 1 and 2 take the start depth; column 3 (x = 160) lies 50 px from the 6 m contour.
+        Assert.That(grid(0), [Is].EqualTo("1,1,-12.00,GridDepth"))
+        Assert.That(grid(2 * 7 + 3), [Is].EqualTo("3,4,-6.00,GridDepth"))
+        ' Column 5 (x = 320) lies beside the quay, 5 to 8 m deep.
+        For Each line In grid.Skip(4 * 7).Take(7)
+            Assert.That(Val(line.Split(","c)(2)), [Is].InRange(-8, -5), line)
+        Next
+    End Sub
+
+    <Test>
+    Public Sub AnyDepthShowsTheClickedDepthAndEnddRewritesTheGrid()
+        Dim f = Step1()
+        Press(f, "Any")
+        ClickPicture(f, 170, 120)
+        Assert.That(Val(Box(f, "WaterDepth")), [Is].InRange(-6.5, -6))
+        IO.File.Delete(Map & ".grid")
+        Press(f, "Endd")
+        Assert.That(Lines(".grid"), Has.Length.EqualTo(42))
+    End Sub
+
+    <Test>
+    Public Sub PlotPerspectiveAndEndRunThrough()
+        Dim f = Step1()
+        Press(f, "Plot", "1", "1", "1", "1")
+        Press(f, "Bt_perspective")
+        Press(f, "EndSeaMap")
+        Assert.That(f.Visible, [Is].False)
+    End Sub
+
+    <Test>
+    Public Sub AnEmptyAnswerEndsTheJobWithoutWriting()
+        Dim f = NewChart()
+        Press(f, "Contour_new", "", "Yes")
+        Assert.That(IO.File.Exists(Map & "_1.contour"), [Is].False)
+        Press(f, "Harborappend", "", "Yes")
+        Assert.That(IO.Directory.GetFiles("h", "*.layout"), [Is].Empty)
+    End Sub
+End Class
