@@ -18,7 +18,9 @@ Public Module Ui
 
     ''' <summary>A new start of the program: a new menu with new step forms.</summary>
     Public Function Restart() As Global.ModelGen.Form1
-        Global.ModelGen.My.MyProject.Forms.Form1.Dispose()
+        For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+            f.Dispose()
+        Next
         Return Menu
     End Function
 
