@@ -172,9 +172,10 @@ Partial Public Class Form2
             End If
         End If
         ' Depths are entered as positive numbers and stored as negative. An empty answer that is
-        ' not ended gives Val("") = 0.
+        ' not ended gives Val("") = 0. depStart keeps the start depth as entered, positive, as
+        ' the node and model steps read it from the chart.
         dep = -Val(D)
-        depStart = dep
+        depStart = -dep
 
         ' Scaning range, show start point depth,give depth to grid
         Dim StartPointDepth As Integer = 2

@@ -16,6 +16,12 @@ Partial Public Class Form3
         PictureBox1.Image = Image.FromFile(imageFile)
         Mapname = Map.Text
         Dirname = Folder.Text
+        ' TerrianGenData fills these three arrays, so they are made first.
+        maxlayoutline = Integer.Parse(tb_maxlayoutline.Text)
+        MaxcounterN = Integer.Parse(tb_MaxcounterN.Text)
+        layout_dki = New Integer(maxlayoutline) {}
+        contour_dki = New Integer(MaxcounterN) {}
+        quaynode_dki = New Integer(maxlayoutline) {}
         TerrianGenData()
         ' Only the values 1 to 5 set a prompt. Any other value leaves tb_command1 unchanged.
         Boundary = Integer.Parse(tb_Boundary.Text)
@@ -66,12 +72,10 @@ Partial Public Class Form3
         Blod = crty / Nch
 
         'bound
-        maxlayoutline = Integer.Parse(tb_maxlayoutline.Text)
         Maxnode = Integer.Parse(tb_MaxNode.Text)
         Maxbound = Integer.Parse(tb_Maxbound.Text)
         Maxcounterline = Integer.Parse(tb_maxCounterline.Text)
         MaxPointN = Integer.Parse(tb_MaxPointN.Text)
-        MaxcounterN = Integer.Parse(tb_MaxcounterN.Text)
         MaxAll = Integer.Parse(tb_maxall.Text)
         kcm = Integer.Parse(tb_kcm.Text)
         lte = Integer.Parse(tb_lte.Text)
@@ -97,9 +101,6 @@ Partial Public Class Form3
         ' Row index is 0 to maxlayoutline and column index is 0 to MaxcounterN.
         innerboundNo = New Integer(maxlayoutline, MaxcounterN) {}
         outerboundNo = New Integer(Maxbound) {}
-        layout_dki = New Integer(maxlayoutline) {}
-        contour_dki = New Integer(MaxcounterN) {}
-        quaynode_dki = New Integer(maxlayoutline) {}
 
         x_layout = New Double(maxlayoutline, Maxbound) {}
         y_layout = New Double(maxlayoutline, Maxbound) {}

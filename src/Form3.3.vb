@@ -59,9 +59,7 @@ Partial Public Class Form3
             ' The Integer assignment rounds the count. For example, length_right=105 and dx=10
             ' give 9.5, which rounds to 10, so nodes fall at x=10..100.
             pseudoN2 = length_right / dx - 1
-            ' Nr and Nl are set only in this surface branch and are then used by the right and
-            ' left branches. Their quay x positions also come from the quay file read here or in
-            ' the bed branch.
+            ' The right and left faces count Nr and Nl the same way from the quay file.
             Nr = pseudoN2 + 2
             tmp = pseudoN1 + pseudoN2
             For ii = 1 To pseudoN2
@@ -264,6 +262,21 @@ Partial Public Class Form3
             outerboundN = Nboard
         End If         '板樁
         '-----------------------------------------------------------------------------------
+        If Boundary >= 4 Then
+            ' The side faces run from x = 0 to the quay's ends with the surface's spacing dx. The
+            ' ends are read afresh, as Enter has made x_quaynode anew.
+            harborN3 = quaynode_dki(1)
+            FileOpen(2, Mapname & "_1.quaynode", OpenMode.Input)
+            For dki = 1 To harborN3
+                substr = Split(LineInput(2), ",")
+                x_quaynode(1, dki) = Val(substr(0))
+            Next dki
+            FileClose(2)
+            pseudoN2 = x_quaynode(1, 1) / dx - 1
+            pseudoN4 = x_quaynode(1, harborN3) / dx - 1
+            Nr = pseudoN2 + 2
+            Nl = pseudoN4 + 2
+        End If
         If Boundary = 4 Then    'right
             For i = 1 To Nr - 1
                 x(i) = dx * (i - 1)
@@ -282,14 +295,15 @@ Partial Public Class Form3
 
             '-----------right below -------------
             For i = 1 To Nr - 1
-                ' Sea bed nodes are numbered Nr+1..2Nr-1 and run back from crtx in steps of dx.
+                ' Sea bed nodes are numbered Nr+1..2Nr-1 and run back from the quay to x = 0 in
+                ' steps of dx.
                 ii = i + Nr
-                x(ii) = crtx - dx * i
+                x(ii) = dx * (Nr - 1 - i)
                 y(ii) = 0.0#
                 xc = x(ii)
                 yc = y(ii)
                 Call AnyDepth(xc, yc)
-                z(ii) = -depth_xy
+                z(ii) = depth_xy
             Next i
             If Nzone <> 0 Then
                 For i = 1 To Nzone
@@ -312,11 +326,10 @@ Partial Public Class Form3
         '-----------------------------------------------------------------------------------
         If Boundary = 5 Then   'left
             For i = Nl To 1 Step -1
-                x(i) = dx * (i - Nl)
+                x(i) = dx * (Nl - i)
                 y(i) = crty
                 z(i) = 0.0#
             Next i
-            ' Uses harborN3 as left by the last surface or bed run.
             x(2) = (x(3) + x_quaynode(1, harborN3)) / 2
             y(2) = crty
             z(2) = 0.0#
@@ -340,7 +353,7 @@ Partial Public Class Form3
                 xc = x(ii)
                 yc = y(ii)
                 Call AnyDepth(xc, yc)
-                z(ii) = -depth_xy
+                z(ii) = depth_xy
             Next i
             For i = 1 To Nl * 2 - 1 + Nzone
                 ppx = x(i)

@@ -98,13 +98,15 @@ Partial Public Class Form3
                 y_innNode(jnode) = y_corner(jnode)
                 ppy = y_innNode(jnode)
                 z_innNode(jnode) = z_corner(jnode)
-                If Boundary = 2 Then z_innNode(jnode) = 0.0
+                If Boundary = 1 Then z_innNode(jnode) = 0.0
                 ' Inner node numbers continue after the boundtotalN boundary nodes, so slot 1
                 ' becomes boundtotalN + 1.
                 innerNodeNo(jnode) = jnode + boundtotalN
                 g.FillEllipse(brush, ppx, ppy, dot, dot)
                 If plotYN = 1 Then g.DrawString(jnode, myfont, brush, ppx, ppy)
             Next jnode
+            ' The grid nodes below follow the corners from slot m + 1 on.
+            jnode = m
 
             'invalid grid are detect in the following procedure
             '        quay
@@ -190,11 +192,11 @@ Partial Public Class Form3
                     tmp1 = 1
                     If layoutline > 1 Then
                         For kk = 2 To layoutline
-                            For k = 1 To layout_dki(kk) - 1
-                                xtmp1 = x_layout(kk, k)
-                                ytmp1 = y_layout(kk, k)
-                                xtmp2 = x_layout(kk, k + 1)
-                                ytmp2 = y_layout(kk, k + 1)
+                            For k = 1 To quaynode_dki(kk) - 1
+                                xtmp1 = x_quaynode(kk, k)
+                                ytmp1 = y_quaynode(kk, k)
+                                xtmp2 = x_quaynode(kk, k + 1)
+                                ytmp2 = y_quaynode(kk, k + 1)
                                 ' This is the cross-product sign of the point against edge k. Zero
                                 ' or negative clears tmp1. Exit For leaves only this edge loop, so
                                 ' later layouts are still scanned.
@@ -279,8 +281,8 @@ L0:
             If Nzone = 0 Then GoTo L1
             For i = 1 To Nzone
                 For j = 1 To Nch - 1
-                    ' Numbering is zone by zone, e.g. Nch = 4 puts zone 2 at slots 5 to 7.
-                    jnode = Nch * (i - 1) + j
+                    ' Numbering is zone by zone, e.g. Nch = 4 puts zone 2 at slots 4 to 6.
+                    jnode = (Nch - 1) * (i - 1) + j
                     x_innNode(jnode) = 0
                     y_innNode(jnode) = crty / Nch * j
                     ' Depths are spread evenly inside (0, -depStart), excluding both ends, e.g.

@@ -156,7 +156,7 @@ Partial Public Class Form3
             ppy = y(i)
             ' Depths are rounded to two decimals in this combined file only. The separate per-part
             ' files write z at full precision.
-            ppz = Format(z(i), "###.##")
+            ppz = Format(z(i), "0.##")
             PrintLine(2, ppx & "," & ppy & "," & ppz & "," & i & ",outerbound")
         Next
 
@@ -166,7 +166,7 @@ Partial Public Class Form3
                 For dki = 1 To quaynode_dki(i + 1)
                     ppx = x_innBound(i, dki)
                     ppy = y_innBound(i, dki)
-                    ppz = Format(z_innBound(i, dki), "###.##")
+                    ppz = Format(z_innBound(i, dki), "0.##")
                     PrintLine(2, ppx & "," & ppy & "," & ppz & "," & i & "," & dki & ",innBound")
                 Next
             Next
@@ -212,8 +212,8 @@ Partial Public Class Form3
         FileClose(2)
 
         ' Each inner boundary gets its own coordinate file and number file, named with its index,
-        ' e.g. Mapname_2.innerBound_bed. Only surface and bed names are set here.
-        If nin <> 0 Then
+        ' e.g. Mapname_2.innerBound_bed. Only the surface and the bed have them.
+        If nin <> 0 And Boundary <= 2 Then
             For i = 1 To nin
                 str = i
 

@@ -3,6 +3,8 @@ Partial Public Class Form3
 
 
     Private Sub AnyDepth(ByVal xc As Integer, ByVal yc As Integer)
+        ' Its own cell indices, so the node loops that call it keep theirs.
+        Dim i, j As Integer
 
         ' Redrawing first leaves only the newest clicked point marked.
         g.Clear(PictureBox1.BackColor)

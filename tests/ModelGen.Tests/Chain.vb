@@ -31,7 +31,7 @@ Public Module Chain
             bmp.Save("h.png", Imaging.ImageFormat.Png)
         End Using
         SetBoxes(f, "Fname", "h.png", "Map", Map, "Folder", "h", "ScreenX", "400", "ScreenY", "300",
-                 "Xlength", "400", "Ylength", "300", "GridY", "7")
+                 "Xlength", "400", "Ylength", "300", "GridY", "8")
         Press(f, "Button1", "1", "0")
         Return f
     End Function
@@ -82,6 +82,20 @@ Public Module Chain
         Press(f, "All_end")
         Breakwater(f)
         Press(f, "All_end")
+        Return f
+    End Function
+
+    ''' <summary>Step 2 for one face: Enter, boundary nodes, interior nodes, save.</summary>
+    Public Function Step2(face As Integer) As Global.ModelGen.Form3
+        Dim menu = Ui.Menu
+        Press(menu, "NodeGen")
+        Dim f = menu.Form_Node
+        SetBoxes(f, "Fname", "h.png", "Map", Map, "Folder", "h", "tb_Boundary", CStr(face), "tb_Ny", "7", "tb_Nyb", "7",
+                 "tb_Nch", "4", "tb_Nzone", "2")
+        Press(f, "Eenter")
+        Press(f, "BoundaryNode", "0")
+        Press(f, "Innnode", "0")
+        Press(f, "NodeSave")
         Return f
     End Function
 End Module

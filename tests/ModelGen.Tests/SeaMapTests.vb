@@ -4,7 +4,7 @@ Public Class SeaMapTests
     <Test>
     Public Sub NewCaseWritesTheChartAndReloadReadsItBackWithTheGrid()
         Dim f = NewChart()
-        Assert.That(Lines(".chart"), [Is].EqualTo({"400,x_length", "300,y_length", "400,crtx", "300,crty", "7,NyGrid",
+        Assert.That(Lines(".chart"), [Is].EqualTo({"400,x_length", "300,y_length", "400,crtx", "300,crty", "8,NyGrid",
                                                   "0,depStart", "0,layoutline", "0,contourline"}))
         IO.File.WriteAllLines(Map & ".chart", {"400,x", "300,y", "400,c", "300,c", "7,N", "12,d", "0,l", "0,c"})
         IO.File.WriteAllLines(Map & ".grid", Enumerable.Range(0, 42).Select(Function(k) $"{k \ 7 + 1},{k Mod 7 + 1},-{k},GridDepth"))

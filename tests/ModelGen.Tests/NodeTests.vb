@@ -1,0 +1,120 @@
+''' <summary>Step 2, Form3: the nodes of each face, from the chart of step 1.</summary>
+<TestFixture, Apartment(Threading.ApartmentState.STA)>
+Public Class NodeTests
+    Private f As Global.ModelGen.Form3
+
+    <OneTimeSetUp>
+    Public Sub MakeTheNodesOfEveryFace()
+        Step1()
+        For face = 1 To 5
+            f = Step2(face)
+        Next
+    End Sub
+
+    Private Shared Function Points(suffix As String) As Double()()
+        Return Lines(suffix).Select(Function(l) l.Split(","c).Take(3).Select(Function(v) Val(v)).ToArray()).ToArray()
+    End Function
+
+    <Test>
+    Public Sub EnterWritesTheDimensionFile()
+        Assert.That(Lines(".Dimension"), Has.Length.EqualTo(9).And.Member("10,maxlayoutline").And.Member("1000,lte"))
+        Assert.That(Box(f, "tb_Nx"), [Is].EqualTo("6"))
+    End Sub
+
+    <Test>
+    Public Sub SurfaceAndBedRunAroundTheQuayWithTheBreakwaterInside()
+        For Each face In {"surface", "bed"}
+            Dim outer = Points(".outerBound_" & face)
+            ' 7 nodes up the offshore edge, 3 along y = 0, the 7 quay nodes, 3 back along y = crty.
+            Assert.That(outer, Has.Length.EqualTo(20), face)
+            Assert.That(outer(10).Take(2), [Is].EqualTo({300, 0}), face)
+            Assert.That(outer(16).Take(2), [Is].EqualTo({300, 300}), face)
+            Assert.That(Lines("_1.innerBound_No_" & face).Select(Function(l) l.Split(","c)(0)), [Is].EqualTo({"21", "22", "23", "24", "25"}))
+            Assert.That(Lines(".totalNode_" & face), Has.Member("20,outerboundN").And.Member("10,innerNodeN"))
+        Next
+        Dim bed = Points(".outerBound_bed")
+        Assert.That(bed(0)(2), [Is].EqualTo(-12), "the offshore edge lies at the start depth")
+        Assert.That(bed(13)(2), [Is].EqualTo(-8), "the quay node keeps its depth")
+        Assert.That(Points(".outerBound_surface").Select(Function(p) p(2)), [Is].All.EqualTo(0))
+    End Sub
+
+    <Test>
+    Public Sub InteriorNodesLieInTheWaterOutsideTheBreakwater()
+        For Each face In {"surface", "bed"}
+            Dim inner = Points(".innerNode_" & face)
+            Assert.That(inner, Has.Length.EqualTo(10), face)
+            For Each p In inner
+                Assert.That(p(0) > 0 And p(0) < 280 And p(1) > 0 And p(1) < 300, $"{face} {p(0)},{p(1)}")
+                Assert.That(p(0) >= 150 And p(0) <= 220 And p(1) >= 100 And p(1) <= 200, [Is].False, $"{face} {p(0)},{p(1)}")
+            Next
+        Next
+        Assert.That(Points(".innerNode_bed").Select(Function(p) p(2)), [Is].All.LessThan(-5))
+    End Sub
+
+    <Test>
+    Public Sub TheBoardIsARingOfTheStartSectionWithItsZones()
+        Assert.That(Lines(".outerBound_board"), Has.Length.EqualTo(5 * 2 + 2 * 2))
+        Dim inner = Points(".innerNode_board")
+        Assert.That(inner.Select(Function(p) p(2)), [Is].EqualTo({-4, -4, -4, -8, -8, -8}))
+        Assert.That(inner.Select(Function(p) p(1)), [Is].EqualTo({75, 150, 225, 75, 150, 225}))
+    End Sub
+
+    <Test>
+    Public Sub SideFacesRunFromTheOffshoreEdgeToTheQuayAndDownToTheBed()
+        Dim right = Points(".outerBound_right")
+        Dim left = Points(".outerBound_left")
+        ' Surface 0 .. quay (5), bed back to x = 0 (4), zones up the offshore edge (2).
+        Assert.That(right.Select(Function(p) p(0)), [Is].EqualTo({0, 80, 160, 230, 300, 240, 160, 80, 0, 0, 0}))
+        Assert.That(right.Skip(5).Select(Function(p) p(2)), [Is].EqualTo({-5.83, -10, -12, -12, -8, -4}))
+        ' From the quay's end back to x = 0, down the offshore edge, then the bed to the quay.
+        Assert.That(left.Select(Function(p) p(0)), [Is].EqualTo({300, 230, 160, 80, 0, 0, 0, 0, 80, 160, 240}))
+        Assert.That(left.Skip(5).Select(Function(p) p(2)), [Is].All.LessThan(0))
+        Assert.That(Lines(".outerBound_No_left"), [Is].EqualTo(Enumerable.Range(1, 11).Select(Function(k) $"{k},{k}")))
+    End Sub
+End Class
+
+''' <summary>Form3's jobs driven by clicks on the chart.</summary>
+<TestFixture, Apartment(Threading.ApartmentState.STA)>
+Public Class NodeClickTests
+    <Test>
+    Public Sub InnpointClicksAddNodesThatNodeSaveKeeps()
+        Step1()
+        For Each face In {1, 2}
+            Dim f = Step2(face)
+            Press(f, "Innpoint", "OK", "0", "0")
+            ClickPicture(f, 10, 10, MouseButtons.Right)
+            ClickPicture(f, 100, 130)
+            ClickPicture(f, 100, 130)
+            Assert.That(Box(f, "tb_point"), [Is].EqualTo("1"))
+            Press(f, "NodeSave")
+            Dim saved = Lines(If(face = 1, ".innerPoint_surface", ".innerPoint_bed"))
+            Assert.That(saved(0), [Is].EqualTo("1,pointN"))
+            Assert.That(saved(1), [Does].StartWith("100,130," & If(face = 1, "0,", "-1")))
+            Assert.That(Lines(If(face = 1, ".totalNode_surface", ".totalNode_bed")), Has.Member("1,pointN"))
+        Next
+    End Sub
+
+    <Test>
+    Public Sub NodePlotAnyDepthPlotAndEnd()
+        Step1()
+        Dim f = Step2(2)
+        Press(f, "Node_plot", "1")
+        Press(f, "Any")
+        ClickPicture(f, 10, 10, MouseButtons.Right)
+        ClickPicture(f, 100, 130)
+        ClickPicture(f, 100, 130)
+        Assert.That(Val(Box(f, "tb_z")), [Is].InRange(-12, -9))
+        Press(f, "Plot")
+        Press(f, "EndNode")
+        Assert.That(f.Visible, [Is].False)
+    End Sub
+
+    <Test>
+    Public Sub AnEmptyAnswerEndsBoundaryNodeWithoutWriting()
+        Step1()
+        Dim f = Step2(1)
+        IO.File.Delete(Map & ".outerBound_surface")
+        Press(f, "BoundaryNode", "", "Yes")
+        Assert.That(IO.File.Exists(Map & ".outerBound_surface"), [Is].False)
+    End Sub
+End Class
