@@ -80,12 +80,14 @@ Public Class SeaMapTests
     Public Sub GridDepthsFollowTheNearestContours()
         Step1()
         Dim grid = Lines(".grid")
-        Assert.That(grid, Has.Length.EqualTo(6 * 7))
-        ' Columns 1 and 2 take the start depth; column 3 (x = 160) lies 50 px from the 6 m contour.
+        Assert.That(grid, Has.Length.EqualTo(8 * 8))
+        ' Columns lie 57 px apart: 1 and 2 take the start depth, 3 (x = 114) is nearest the 10 m
+        ' contour at x = 60 and 4 (x = 171) the 6 m contour at x = 210.
         Assert.That(grid(0), [Is].EqualTo("1,1,-12.00,GridDepth"))
-        Assert.That(grid(2 * 7 + 3), [Is].EqualTo("3,4,-6.00,GridDepth"))
-        ' Column 5 (x = 320) lies beside the quay, 5 to 8 m deep.
-        For Each line In grid.Skip(4 * 7).Take(7)
+        Assert.That(grid(2 * 8 + 3), [Is].EqualTo("3,4,-10.00,GridDepth"))
+        Assert.That(grid(3 * 8 + 3), [Is].EqualTo("4,4,-6.00,GridDepth"))
+        ' Column 6 (x = 286) lies beside the quay, 5 to 8 m deep.
+        For Each line In grid.Skip(5 * 8).Take(8)
             Assert.That(Val(line.Split(","c)(2)), [Is].InRange(-8, -5), line)
         Next
     End Sub
@@ -95,10 +97,10 @@ Public Class SeaMapTests
         Dim f = Step1()
         Press(f, "Any")
         ClickPicture(f, 170, 120)
-        Assert.That(Val(Box(f, "WaterDepth")), [Is].InRange(-6.5, -6))
+        Assert.That(Val(Box(f, "WaterDepth")), [Is].InRange(-7, -6))
         IO.File.Delete(Map & ".grid")
         Press(f, "Endd")
-        Assert.That(Lines(".grid"), Has.Length.EqualTo(42))
+        Assert.That(Lines(".grid"), Has.Length.EqualTo(64))
     End Sub
 
     <Test>
