@@ -257,9 +257,9 @@ Public Class Form5
 
                 jn = AD(i, p)
 
-                ' jn is 0 on a boundary edge, and a neighbour that has already merged is left
-                ' alone.
-                If VV(jn, 4) = 0 And jn <> 0 Then
+                ' jn is 0 on a boundary edge, and a neighbour that has already merged, or that
+                ' RemoveOut blanked, is left alone.
+                If VV(jn, 4) = 0 And jn <> 0 And VV(jn, 1) <> 0 Then
                     ie1 = Quedge(jn, i)
                     ie2 = ie1 Mod 3 + 1
                     ie3 = ie2 Mod 3 + 1
@@ -316,9 +316,9 @@ Public Class Form5
 
         ' -----------------------------------(Generation of Square node)-------------------------------------
         m = 0 : n = 0
-        ' mapp maps old element numbers to compacted ones, with 0 for removed elements. With NELM
-        ' = 5 and kv = {2, 4}, mapp becomes 1, 0, 2, 0, 3.
-        For i = 1 To NELM : mapp(i) = 1 : Next i
+        ' mapp maps old element numbers to compacted ones, with 0 for removed elements, the ones
+        ' RemoveOut blanked among them. With NELM = 5 and kv = {2, 4}, mapp becomes 1, 0, 2, 0, 3.
+        For i = 1 To NELM : mapp(i) = If(VV(i, 1) = 0, 0, 1) : Next i
         For i = 1 To v : mapp(kv(i)) = 0 : Next i
         For i = 1 To NELM
             If mapp(i) <> 0 Then
@@ -347,7 +347,7 @@ Public Class Form5
             Next j
         Next i
 
-        NELM -= v
+        NELM = m
         For i = 1 To NELM
             ' Spread the corners into odd slots so each even slot can take the midpoint of the
             ' edge that follows. A triangle ends as corners 1, 3, 5 with its centre going to slot

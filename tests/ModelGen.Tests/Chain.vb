@@ -53,11 +53,11 @@ Public Module Chain
         Press(f, "Endd", "1", "OK", "1", "2", "2", "OK", "OK", "1", "2", "2", "OK")
     End Sub
 
-    ''' <summary>港形追加 of line 2, a square breakwater, with its quay nodes at the corners.</summary>
+    ''' <summary>港形追加 of line 2, a square breakwater given by its four corners, with its quay nodes there.</summary>
     Public Sub Breakwater(f As Form)
         Press(f, "Harborappend", "2", "OK")
-        DrawLine(f, {{150, 100}, {150, 200}, {220, 200}, {220, 100}, {150, 100}}, {"4", "4", "4", "4", "4"})
-        Press(f, "Endd", "1", "OK", "2", "0", "0", "0", "0", "OK")
+        DrawLine(f, {{150, 100}, {150, 200}, {220, 200}, {220, 100}}, {"4", "4", "4", "4"})
+        Press(f, "Endd", "1", "OK", "2", "0", "0", "0", "OK")
     End Sub
 
     ''' <summary>等深線 of one depth along x, closed with 單項確定.</summary>
@@ -96,6 +96,32 @@ Public Module Chain
         Press(f, "BoundaryNode", "0")
         Press(f, "Innnode", "0")
         Press(f, "NodeSave")
+        Return f
+    End Function
+
+    ''' <summary>Step 3 for one face: Enter, triangles, outside ones removed, save.</summary>
+    Public Function Step3(face As Integer) As Global.ModelGen.Form4
+        Dim menu = Ui.Menu
+        Press(menu, "TriAngle")
+        Dim f = menu.Form_TriAngle
+        SetBoxes(f, "Fname", "h.png", "Map", Map, "Folder", "h", "tb_Boundary", CStr(face))
+        Press(f, "Eenter")
+        Press(f, "Trimesh_Boundary")
+        Press(f, "RemoveOut")
+        Press(f, "TriSave")
+        Return f
+    End Function
+
+    ''' <summary>Step 4 for one face: Enter, quadrilaterals, smoothing, save.</summary>
+    Public Function Step4(face As Integer) As Global.ModelGen.Form5
+        Dim menu = Ui.Menu
+        Press(menu, "Square")
+        Dim f = menu.Form_Square
+        SetBoxes(f, "Fname", "h.png", "Map", Map, "Folder", "h", "tb_Boundary", CStr(face))
+        Press(f, "Eenter")
+        Press(f, "Squmesh")
+        Press(f, "Relocate")
+        Press(f, "SquareSave")
         Return f
     End Function
 End Module
