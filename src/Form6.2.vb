@@ -43,7 +43,6 @@ Partial Public Class Form6
         ReDim FR(MaxAll), UC(MaxAll), VC(MaxAll) '宣告網格邊界條件與流速
         ReDim quaynode_dki(maxlayoutline)
         Call TerrianGenData() '母圖讀取
-        Call NodeGenData()
         ' Xscale and xkgein are reciprocals that convert between map units and picture pixels. For
         ' crtx 800 and x_length 400, Xscale is 2 and xkgein is 0.5.
         Xscale = crtx / x_length
@@ -133,9 +132,9 @@ Partial Public Class Form6
         ReDim start_jnb(startN), start_nei(startN, 4), x_start(startN),
               y_start(startN), z_start(startN), VVStart(startN, 4)
         ' NyStart must be at least 2, because the width crty is split into NyStart - 1 intervals.
-        ' Layer 1 sits at depth 0 and layer zone + 1 at depStart.
+        ' Layer 1 sits at depth 0 and layer zone + 1 at the start depth below it.
         dy = crty / (NyStart - 1)
-        dz = depStart / zone
+        dz = -depStart / zone
         For i = 1 To zone + 1
             For j = 1 To NyStart
                 k = (i - 1) * NyStart + j
@@ -383,11 +382,11 @@ Partial Public Class Form6
                     x_left(k) = x(pseudoN1 + pseudoN1 + harborN3 + j)
                     z_left(k) = z(pseudoN1 + pseudoN1 + harborN3 - 1 + j) / zone * (i - 1)
                 End If
-                ' The last column is tied to x(1). Its depth per layer is depStart / zone * (i -
+                ' The last column is tied to x(1). Its depth per layer is -depStart / zone * (i -
                 ' 1), the same depth the start boundary gives each layer.
                 If (j = NxLeft) Then '計算左上角節點
                     x_left(k) = x(1)
-                    z_left(k) = depStart / zone * (i - 1)
+                    z_left(k) = -depStart / zone * (i - 1)
                 End If
                 ' Every left-boundary node lies on the far edge, y = crty.
                 y_left(k) = crty

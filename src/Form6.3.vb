@@ -18,7 +18,10 @@ Partial Public Class Form6
             ' Nodes form zone + 1 layers of NxyIsland nodes each. For example, NxyIsland = 5 and
             ' zone = 2 give 15 nodes, numbered k = (i - 1) * 5 + j.
             islandN(ii) = NxyIsland(ii) * (zone + 1)
-            islandE(ii) = NxyIsland(ii) * zone
+            ' The ring closes on its first node, so each layer has NxyIsland - 1 elements.
+            islandE(ii) = (NxyIsland(ii) - 1) * zone
+            Node_inn.Text = islandN(ii)
+            Elm_inn.Text = islandE(ii)
             ReDim island_jnb(nin, islandN(ii))
             ReDim island_nei(nin, islandN(ii), 4)
             ReDim x_island(nin, islandN(ii))

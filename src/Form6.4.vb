@@ -315,7 +315,8 @@ Partial Public Class Form6
         Next i
         FileClose(2)
 
-        If nin <> 0 Then
+        ' Only the surface and the bed have inner boundaries.
+        If nin <> 0 And Boundary <= 2 Then
             For i = 1 To nin
                 ' Assigning the Integer to str gives its decimal text. This makes a name such as
                 ' Mapname_1.innerBound_surface, and the number in the name matches row i of
@@ -366,6 +367,9 @@ Partial Public Class Form6
             If Boundary = 2 Then
                 fname2 = Mapname & ".innerNode_bed"
             End If
+            If Boundary = 3 Then fname2 = Mapname & ".innerNode_board"
+            If Boundary = 4 Then fname2 = Mapname & ".innerNode_right"
+            If Boundary = 5 Then fname2 = Mapname & ".innerNode_left"
             FileOpen(2, fname2, OpenMode.Input)
 
             For j = 1 To innerNodeN
@@ -383,6 +387,9 @@ Partial Public Class Form6
             If Boundary = 2 Then
                 fname2 = Mapname & ".innerNode_No_bed"
             End If
+            If Boundary = 3 Then fname2 = Mapname & ".innerNode_No_board"
+            If Boundary = 4 Then fname2 = Mapname & ".innerNode_No_right"
+            If Boundary = 5 Then fname2 = Mapname & ".innerNode_No_left"
             FileOpen(2, fname2, OpenMode.Input)
 
             For i = 1 To innerNodeN
