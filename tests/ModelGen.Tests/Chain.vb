@@ -124,4 +124,29 @@ Public Module Chain
         Press(f, "SquareSave")
         Return f
     End Function
+
+    ''' <summary>Steps 1 to 4 for the surface and the bed, with the nodes of all five faces.</summary>
+    Public Sub Steps1To4()
+        Step1()
+        For face = 1 To 5
+            Step2(face)
+        Next
+        For face = 1 To 2
+            Step3(face)
+            Step4(face)
+        Next
+    End Sub
+
+    ''' <summary>Step 5: Enter, then every face of the model.</summary>
+    Public Function Step5() As Global.ModelGen.Form6
+        Dim menu = Ui.Menu
+        Press(menu, "Tb_model")
+        Dim f = menu.Form_Model
+        SetBoxes(f, "Fname", "h.png", "Map", Map, "Folder", "h", "tb_NyStart", "7")
+        Press(f, "Eenter")
+        For Each face In {"Bt_surface", "Bt_seabed", "Bt_start", "Bt_right", "Bt_Harbor", "Bt_left", "Bt_Island"}
+            Press(f, face)
+        Next
+        Return f
+    End Function
 End Module
