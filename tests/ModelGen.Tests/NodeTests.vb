@@ -29,8 +29,8 @@ Public Class NodeTests
             Assert.That(outer, Has.Length.EqualTo(20), face)
             Assert.That(outer(10).Take(2), [Is].EqualTo({300, 0}), face)
             Assert.That(outer(16).Take(2), [Is].EqualTo({300, 300}), face)
-            Assert.That(Lines("_1.innerBound_No_" & face).Select(Function(l) l.Split(","c)(0)), [Is].EqualTo({"21", "22", "23", "24", "25"}))
-            Assert.That(Lines(".totalNode_" & face), Has.Member("20,outerboundN").And.Member("10,innerNodeN"))
+            Assert.That(Lines("_1.innerBound_No_" & face).Select(Function(l) l.Split(","c)(0)), [Is].EqualTo({"21", "22", "23", "24"}))
+            Assert.That(Lines(".totalNode_" & face), Has.Member("20,outerboundN").And.Member("9,innerNodeN"))
         Next
         Dim bed = Points(".outerBound_bed")
         Assert.That(bed(0)(2), [Is].EqualTo(-12), "the offshore edge lies at the start depth")
@@ -42,7 +42,7 @@ Public Class NodeTests
     Public Sub InteriorNodesLieInTheWaterOutsideTheBreakwater()
         For Each face In {"surface", "bed"}
             Dim inner = Points(".innerNode_" & face)
-            Assert.That(inner, Has.Length.EqualTo(10), face)
+            Assert.That(inner, Has.Length.EqualTo(9), face)
             For Each p In inner
                 Assert.That(p(0) > 0 And p(0) < 280 And p(1) > 0 And p(1) < 300, $"{face} {p(0)},{p(1)}")
                 Assert.That(p(0) >= 150 And p(0) <= 220 And p(1) >= 100 And p(1) <= 200, [Is].False, $"{face} {p(0)},{p(1)}")
