@@ -279,7 +279,7 @@ Partial Public Class Form4
         For jstart = 1 To totalN + 3
             adres(jstart) = 0
         Next jstart
-        For jstart = 1 To np - 1
+        For jstart = 1 To np
             ' adres gives each boundary node its position in list and 0 to every other node.
             ' Delaunay and Search read it to keep consecutive boundary nodes joined.
             adres(list(jstart)) = jstart

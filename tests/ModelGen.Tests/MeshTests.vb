@@ -51,7 +51,7 @@ Public Class MeshTests
                 covered += Math.Abs(Area(corners))
             Next
             ' The water, 87000 px² inside the quay less the breakwater's 7000, is covered once.
-            Assert.That(covered, [Is].InRange(80000, 87000.5), face)
+            Assert.That(covered, [Is].EqualTo(80000).Within(0.5), face)
         Next
     End Sub
 
@@ -80,7 +80,7 @@ Public Class MeshTests
             Assert.That(quads.Count, [Is].InRange(triangles * 3 \ 2 * 2, triangles * 3), face)
             Assert.That(quads.SelectMany(Function(q) q), [Is].All.InRange(1, xyz.Count), face)
             Dim covered = quads.Sum(Function(q) Math.Abs(Area(q.Select(Function(n) xyz(n)).ToList())))
-            Assert.That(covered, [Is].InRange(80000, 87000.5), face)
+            Assert.That(covered, [Is].EqualTo(80000).Within(0.5), face)
             ' A midpoint is made once for an edge that two elements share.
             Dim places = xyz.Values.Select(Function(p) $"{p(0):0.0},{p(1):0.0}").ToList()
             Assert.That(places, [Is].Unique, face)
