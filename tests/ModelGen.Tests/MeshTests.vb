@@ -52,6 +52,11 @@ Public Class MeshTests
             Next
             ' The water, 87000 px² inside the quay less the breakwater's 7000, is covered once.
             Assert.That(covered, [Is].EqualTo(80000).Within(0.5), face)
+            ' Each node lists the kept elements around it, and only those.
+            Dim vv = Rows(".TriDATA_" & face, "VV").ToDictionary(Function(p) p(3), Function(p) p.Take(3).ToArray())
+            For Each nb In Rows(".TriDATA_" & face, "NEI")
+                Assert.That(vv(nb(0)), Has.Member(nb(1)), $"{face} node {nb(1)} element {nb(0)}")
+            Next
         Next
     End Sub
 
@@ -59,6 +64,10 @@ Public Class MeshTests
     Public Sub TriangleButtonsRunOnTheSavedMesh()
         Dim tri = Menu.Form_TriAngle
         Press(tri, "Triplot", "1", "1")
+        ' Triplot reads the saved mesh back: the same elements as TriSave wrote.
+        Dim saved = Rows(".TriDATA_bed", "VV")
+        Assert.That(tri.NELM, [Is].EqualTo(saved.Length))
+        Assert.That({tri.VV(7, 1), tri.VV(7, 2), tri.VV(7, 3)}, [Is].EqualTo(saved(6).Take(3).Select(Function(v) CInt(v))))
         Press(tri, "Node_plot", "1")
         Press(tri, "NeiborElm", "5", "1")
         Press(tri, "ADelm", "3", "1")
