@@ -99,30 +99,24 @@ Public Module Chain
         Return f
     End Function
 
+    ''' <summary>Opens a step from the menu on the chart's files and presses its buttons in turn.</summary>
+    Private Function RunStep(Of T As Form)(menuButton As String, f As T, face As Integer, ParamArray buttons() As String) As T
+        Press(Ui.Menu, menuButton)
+        SetBoxes(f, "Fname", "h.png", "Map", Map, "Folder", "h", "tb_Boundary", CStr(face))
+        For Each name In buttons
+            Press(f, name)
+        Next
+        Return f
+    End Function
+
     ''' <summary>Step 3 for one face: Enter, triangles, outside ones removed, save.</summary>
     Public Function Step3(face As Integer) As Global.ModelGen.Form4
-        Dim menu = Ui.Menu
-        Press(menu, "TriAngle")
-        Dim f = menu.Form_TriAngle
-        SetBoxes(f, "Fname", "h.png", "Map", Map, "Folder", "h", "tb_Boundary", CStr(face))
-        Press(f, "Eenter")
-        Press(f, "Trimesh_Boundary")
-        Press(f, "RemoveOut")
-        Press(f, "TriSave")
-        Return f
+        Return RunStep("TriAngle", Ui.Menu.Form_TriAngle, face, "Eenter", "Trimesh_Boundary", "RemoveOut", "TriSave")
     End Function
 
     ''' <summary>Step 4 for one face: Enter, quadrilaterals, smoothing, save.</summary>
     Public Function Step4(face As Integer) As Global.ModelGen.Form5
-        Dim menu = Ui.Menu
-        Press(menu, "Square")
-        Dim f = menu.Form_Square
-        SetBoxes(f, "Fname", "h.png", "Map", Map, "Folder", "h", "tb_Boundary", CStr(face))
-        Press(f, "Eenter")
-        Press(f, "Squmesh")
-        Press(f, "Relocate")
-        Press(f, "SquareSave")
-        Return f
+        Return RunStep("Square", Ui.Menu.Form_Square, face, "Eenter", "Squmesh", "Relocate", "SquareSave")
     End Function
 
     ''' <summary>Steps 1 to 4 for the surface and the bed, with the nodes of all five faces.</summary>
