@@ -356,34 +356,19 @@ Partial Public Class Form2
             yc = e.Y
             x1 = xc * Xscale  '作圖座標
             y1 = yc * Yscale  '作圖座標
-            ' The \ operator rounds both operands to Long first, so the cell index uses a rounded
-            ' spacing while xr_a uses the exact one. With dxGrid = 60.4 and xc = 120: 120 \ 60 =
-            ' 2, so i = 3 and xr_a = 120 - 120.8 = -0.8. The negative branches below handle this
-            ' case.
-            i = xc \ dxGrid + 1
-            j = yc \ dyGrid + 1
+            ' The cell left of and above the click, 1-based; a click on the right or bottom edge
+            ' takes the last cell, so Depth is read up to NxGrid and NyGrid.
+            i = Math.Min(Int(xc / dxGrid), NxGrid - 2) + 1
+            j = Math.Min(Int(yc / dyGrid), NyGrid - 2) + 1
             xr_a = xc - (i - 1) * dxGrid  'relative coordinate
             yr_a = yc - (j - 1) * dyGrid  'relative coordinate
-            ' tx and ty are fractions of a cell, normally 0 to 1, and slightly negative in the
-            ' rounding case above.
+            ' tx and ty are fractions of a cell, 0 to 1.
             tx = xr_a / dxGrid
             ty = yr_a / dyGrid
 
-            ' Depth is indexed (x cell, y cell) from 1 and is read up to i + 1 and j + 1. A click
-            ' on the right or bottom edge gives i = NxGrid or j = NyGrid, so Depth must extend one
-            ' past that.
-            If xr_a >= 0 Then                   'bilinear interpolation
-                r1 = Depth(i, j) + tx * (Depth(i, j + 1) - Depth(i, j))
-            End If
-            If xr_a < 0 Then
-                r1 = Depth(i, j - 1) + tx * (Depth(i, j) - Depth(i, j - 1))
-            End If
-            If yr_a >= 0 Then
-                r2 = Depth(i + 1, j) + tx * (Depth(i + 1, j + 1) - Depth(i + 1, j))
-            End If
-            If yr_a < 0 Then
-                r2 = Depth(i, j) + tx * (Depth(i + 1, j) - Depth(i, j))
-            End If
+            'bilinear interpolation: along x on rows j and j + 1, then along y
+            r1 = Depth(i, j) + tx * (Depth(i + 1, j) - Depth(i, j))
+            r2 = Depth(i, j + 1) + tx * (Depth(i + 1, j + 1) - Depth(i, j + 1))
             ' Format rounds to two decimals as text, and assigning that text to the Double parses
             ' it back. For example, 12.346 becomes 12.35.
             depth_xy = Format((r1 + ty * (r2 - r1)), "####.#0")

@@ -364,27 +364,18 @@ Partial Public Class Form2
         y1 = yc * Yscale
 
         ' The pixel is turned into a 1-based cell index plus a fraction within the cell. Example:
-        ' xc=37, dxGrid=15 gives i=3, xr_a=7, tx≈0.47. Neighbours at i+1 and j+1 are read, so the
-        ' pixel must lie inside the grid.
-        i = xc \ dxGrid + 1
-        j = yc \ dyGrid + 1
+        ' xc=37, dxGrid=15 gives i=3, xr_a=7, tx≈0.47. A pixel on the right or bottom edge takes
+        ' the last cell, so the neighbours at i+1 and j+1 lie inside the grid.
+        i = Math.Min(Int(xc / dxGrid), NxGrid - 2) + 1
+        j = Math.Min(Int(yc / dyGrid), NyGrid - 2) + 1
         xr_a = xc - (i - 1) * dxGrid
         yr_a = yc - (j - 1) * dyGrid
         tx = xr_a / dxGrid
         ty = yr_a / dyGrid
 
-        If xr_a >= 0 Then
-            r1 = Depth(i, j) + tx * (Depth(i, j + 1) - Depth(i, j))
-        End If
-        If xr_a < 0 Then
-            r1 = Depth(i, j - 1) + tx * (Depth(i, j) - Depth(i, j - 1))
-        End If
-        If yr_a >= 0 Then
-            r2 = Depth(i + 1, j) + tx * (Depth(i + 1, j + 1) - Depth(i + 1, j))
-        End If
-        If yr_a < 0 Then
-            r2 = Depth(i, j) + tx * (Depth(i + 1, j) - Depth(i, j))
-        End If
+        ' Bilinear: along x on rows j and j + 1, then along y.
+        r1 = Depth(i, j) + tx * (Depth(i + 1, j) - Depth(i, j))
+        r2 = Depth(i, j + 1) + tx * (Depth(i + 1, j + 1) - Depth(i, j + 1))
 
         ' The result is kept as text with up to two decimals.
         depth_xy = Format(r1 + ty * (r2 - r1), "####.##")

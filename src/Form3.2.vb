@@ -141,8 +141,8 @@ Partial Public Class Form3
         ykgein = y_length / crty
 
         ' 400 pixels with NyGrid=5 gives a spacing of 100.
-        dyGrid = Math.Round(crty / (NyGrid - 1))
-        dxGrid = Math.Round(crtx / (NxGrid - 1))
+        dyGrid = crty / (NyGrid - 1)
+        dxGrid = crtx / (NxGrid - 1)
 
         ' nin counts the layout lines after the first. With one line or fewer it stays 0.
         If layoutline > 1 Then

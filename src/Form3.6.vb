@@ -368,29 +368,16 @@ Partial Public Class Form3
 
     Private Sub AnyDepth_2(xc As Integer, yc As Integer)
         ' 1-based grid cell of the point. Example: dxGrid 10, xc 37 gives i 4, xr_a 7 and tx 0.7.
-        ' dxGrid and dyGrid must not be zero.
-        i = xc \ dxGrid + 1
-        j = yc \ dyGrid + 1
+        ' dxGrid and dyGrid must not be zero. A point on the far edge takes the last cell.
+        i = Math.Min(Int(xc / dxGrid), NxGrid - 2) + 1
+        j = Math.Min(Int(yc / dyGrid), NyGrid - 2) + 1
         xr_a = xc - (i - 1) * dxGrid
         yr_a = yc - (j - 1) * dyGrid
         tx = xr_a / dxGrid
         ty = yr_a / dyGrid
-        ' \ truncates toward zero, so the negative-remainder branches apply only to negative xc or
-        ' yc.
-        If xr_a >= 0 Then
-            ' Reads up to Depth(i + 1, j + 1), so the point must lie inside the grid with one more
-            ' row and column beyond its cell.
-            r1 = Depth(i, j) + tx * (Depth(i, j + 1) - Depth(i, j))
-        End If
-        If xr_a < 0 Then
-            r1 = Depth(i, j - 1) + tx * (Depth(i, j) - Depth(i, j - 1))
-        End If
-        If yr_a >= 0 Then
-            r2 = Depth(i + 1, j) + tx * (Depth(i + 1, j + 1) - Depth(i + 1, j))
-        End If
-        If yr_a < 0 Then
-            r2 = Depth(i, j) + tx * (Depth(i + 1, j) - Depth(i, j))
-        End If
+        ' Bilinear: along x on rows j and j + 1, then along y.
+        r1 = Depth(i, j) + tx * (Depth(i + 1, j) - Depth(i, j))
+        r2 = Depth(i, j + 1) + tx * (Depth(i + 1, j + 1) - Depth(i, j + 1))
         ' Passing through the "###.##" string rounds the depth to two decimals. A value below 1 is
         ' shown without a leading zero, for example .47.
         depth_xy = Format(r1 + ty * (r2 - r1), "###.##")
@@ -404,24 +391,14 @@ Partial Public Class Form3
     ''' Same interpolation as AnyDepth_2, but it also marks the picked point with a red dot.
     ''' </summary>
     Private Sub AnyDepth_1(xc As Integer, yc As Integer)
-        i = xc \ dxGrid + 1
-        j = yc \ dyGrid + 1
+        i = Math.Min(Int(xc / dxGrid), NxGrid - 2) + 1
+        j = Math.Min(Int(yc / dyGrid), NyGrid - 2) + 1
         xr_a = xc - (i - 1) * dxGrid
         yr_a = yc - (j - 1) * dyGrid
         tx = xr_a / dxGrid
         ty = yr_a / dyGrid
-        If xr_a >= 0 Then
-            r1 = Depth(i, j) + tx * (Depth(i, j + 1) - Depth(i, j))
-        End If
-        If xr_a < 0 Then
-            r1 = Depth(i, j - 1) + tx * (Depth(i, j) - Depth(i, j - 1))
-        End If
-        If yr_a >= 0 Then
-            r2 = Depth(i + 1, j) + tx * (Depth(i + 1, j + 1) - Depth(i + 1, j))
-        End If
-        If yr_a < 0 Then
-            r2 = Depth(i, j) + tx * (Depth(i + 1, j) - Depth(i, j))
-        End If
+        r1 = Depth(i, j) + tx * (Depth(i + 1, j) - Depth(i, j))
+        r2 = Depth(i, j + 1) + tx * (Depth(i + 1, j + 1) - Depth(i, j + 1))
         depth_xy = Format(r1 + ty * (r2 - r1), "###.##")
         brush.Color = Color.Red
         myfont = New Font("Century", 10, FontStyle.Italic)

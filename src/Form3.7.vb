@@ -13,33 +13,20 @@ Partial Public Class Form3
         x1 = xc * Xscale
         y1 = yc * Yscale
 
-        ' Grid indices are 1-based, and integer division picks the cell left of or above the
-        ' click. For example, xc=250 with dxGrid=100 gives i=3, xr_a=50 and tx=0.5.
-        i = xc \ dxGrid + 1
-        j = yc \ dyGrid + 1
+        ' Grid indices are 1-based, and the cell is the one left of and above the click; a click
+        ' on the far edge takes the last cell. For example, xc=250 with dxGrid=100 gives i=3,
+        ' xr_a=50 and tx=0.5.
+        i = Math.Min(Int(xc / dxGrid), NxGrid - 2) + 1
+        j = Math.Min(Int(yc / dyGrid), NyGrid - 2) + 1
 
         xr_a = xc - (i - 1) * dxGrid
         yr_a = yc - (j - 1) * dyGrid
         tx = xr_a / dxGrid
         ty = yr_a / dyGrid
 
-        ' To find the depth at the POSITION (xr_a, yc)
-        If xr_a >= 0.0# Then
-            ' This reads the node at j+1, so the click must lie inside the last cell, not on the
-            ' far edge.
-            r1 = Depth(i, j) + tx * (Depth(i, j + 1) - Depth(i, j))
-        End If
-        If xr_a < 0.0# Then
-            r1 = Depth(i, j - 1) + tx * (Depth(i, j) - Depth(i, j - 1))
-        End If
-
-        ' To find the depth at the POSITION ( xr_a, yr_a )
-        If yr_a >= 0.0# Then
-            r2 = Depth(i + 1, j) + tx * (Depth(i + 1, j + 1) - Depth(i + 1, j))
-        End If
-        If yr_a < 0.0# Then
-            r2 = Depth(i, j) + tx * (Depth(i + 1, j) - Depth(i, j))
-        End If
+        ' To find the depth at the POSITION (xr_a, 0) and (xr_a, dyGrid) of the cell
+        r1 = Depth(i, j) + tx * (Depth(i + 1, j) - Depth(i, j))
+        r2 = Depth(i, j + 1) + tx * (Depth(i + 1, j + 1) - Depth(i, j + 1))
 
         ' To find the depth at the POSITION ( xr_a, yr_a )
         depth_xy = Format(r1 + ty * (r2 - r1), "###.##")
@@ -113,14 +100,14 @@ Partial Public Class Form3
         FileClose(1)
 
         ' NyGrid must be at least 2. For example, crty=400 with NyGrid=5 gives dyGrid=100, and a
-        ' chart of 1.5 times its height gives dxGrid=150.
-        dyGrid = CInt(Me.crty / (Me.NyGrid - 1))
-        dxGrid = CInt(dyGrid * (x_length / y_length))
+        ' chart of 1.5 times its height gives dxGrid=150. The grid is computed as Form2 wrote it.
+        dyGrid = Me.crty / (Me.NyGrid - 1)
+        dxGrid = dyGrid * (x_length / y_length)
 
         Me.NxGrid = crtx \ Me.dxGrid + 1
-        ' dxGrid is recomputed so that NxGrid-1 whole cells span crtx exactly. For example,
+        ' dxGrid is recomputed so that NxGrid-1 cells span crtx exactly. For example,
         ' crtx=600 gives NxGrid=5 and dxGrid=150.
-        dxGrid = CInt(Me.crtx / (Me.NxGrid - 1))
+        dxGrid = Me.crtx / (Me.NxGrid - 1)
 
 
         ' Index 0 of each dimension stays unused because all loops start at 1.

@@ -37,7 +37,8 @@ Partial Public Class Form3
     Public myfont = New Font("Century", 8, FontStyle.Italic)
     Public xc, yc As Integer
     Public crtx, crty As Integer
-    Public Nx, Ny, Nxb, Nyb, NxGrid, NyGrid, dxGrid, dyGrid, kcm As Integer
+    Public Nx, Ny, Nxb, Nyb, NxGrid, NyGrid, kcm As Integer
+    Public dxGrid, dyGrid As Double
     Public dot As Integer = 1
     Public Depth(,) As Double
     Public x_length, y_length As Double

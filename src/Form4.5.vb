@@ -144,16 +144,13 @@ Partial Public Class Form4
     Private Sub AnyDepth(xc As Integer, yc As Integer)
         ' Clearing and redrawing the layout leaves only the latest depth mark on screen.
         g.Clear(PictureBox1.BackColor) : ContourLayoutPlot() : x1 = xc * Xscale : y1 = yc * Yscale
-        ' The \ operator rounds dx to a whole number first. Example: dx=50, xc=120 gives i=3,
-        ' xr_a=20, tx=0.4.
-        i = xc \ dx + 1 : j = yc \ dy + 1
-        xr_a = xc - (i - 1) * dx : yr_a = yc - (j - 1) * dy : tx = xr_a / dx : ty = yr_a / dy
-        ' The click must fall before the last grid row and column, because index i+1 and j+1 are
-        ' read.
-        If xr_a >= 0.0 Then r1 = Depth(i, j) + tx * (Depth(i, j + 1) - Depth(i, j))
-        If xr_a < 0.0 Then r1 = Depth(i, j - 1) + tx * (Depth(i, j) - Depth(i, j - 1))
-        If yr_a >= 0.0 Then r2 = Depth(i + 1, j) + tx * (Depth(i + 1, j + 1) - Depth(i + 1, j))
-        If yr_a < 0.0 Then r2 = Depth(i, j) + tx * (Depth(i + 1, j) - Depth(i, j))
+        ' The grid cell of the click, the last one for a click on the far edge. Example:
+        ' dxGrid=50, xc=120 gives i=3, xr_a=20, tx=0.4.
+        i = Math.Min(Int(xc / dxGrid), NxGrid - 2) + 1 : j = Math.Min(Int(yc / dyGrid), NyGrid - 2) + 1
+        xr_a = xc - (i - 1) * dxGrid : yr_a = yc - (j - 1) * dyGrid : tx = xr_a / dxGrid : ty = yr_a / dyGrid
+        ' Bilinear: along x on rows j and j + 1, then along y.
+        r1 = Depth(i, j) + tx * (Depth(i + 1, j) - Depth(i, j))
+        r2 = Depth(i, j + 1) + tx * (Depth(i + 1, j + 1) - Depth(i, j + 1))
         ' The depth is rounded to two decimals.
         depth_xy = Format(r1 + ty * (r2 - r1), "###.##")
         brush.Color = Color.Red() : myfont = New Font("Century", 10, FontStyle.Italic)

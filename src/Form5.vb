@@ -929,18 +929,16 @@ L1:         Next k
         x1 = xc * Xscale
         y1 = yc * Yscale
 
-        i = xc \ dxGrid + 1
-        j = yc \ dyGrid + 1
+        i = Math.Min(Int(xc / dxGrid), NxGrid - 2) + 1
+        j = Math.Min(Int(yc / dyGrid), NyGrid - 2) + 1
 
         xr_a = xc - (i - 1) * dxGrid
         yr_a = yc - (j - 1) * dyGrid
         tx = xr_a / dxGrid
         ty = yr_a / dyGrid
 
-        If xr_a >= 0 Then r1 = Depth(i, j) + tx * (Depth(i, j + 1) - Depth(i, j))
-        If xr_a < 0 Then r1 = Depth(i, j - 1) + tx * (Depth(i, j) - Depth(i, j - 1))
-        If yr_a >= 0 Then r2 = Depth(i + 1, j) + tx * (Depth(i + 1, j + 1) - Depth(i + 1, j))
-        If yr_a < 0 Then r2 = Depth(i, j) + tx * (Depth(i + 1, j) - Depth(i, j))
+        r1 = Depth(i, j) + tx * (Depth(i + 1, j) - Depth(i, j))
+        r2 = Depth(i, j + 1) + tx * (Depth(i + 1, j + 1) - Depth(i, j + 1))
         depth_xy = Format((r1 + ty * (r2 - r1)), "###.##")
 
         brush.Color = Color.Red
@@ -965,22 +963,19 @@ L1:         Next k
 
         ' Reloading the chart refreshes dxGrid, dyGrid and Depth.
         Call TerrianGenData()
-        ' With a Double operand, \ first rounds it to a whole number. With dxGrid = 10.4 and xc =
-        ' 30, this gives 30 \ 10 = 3, i = 4 and xr_a = 30 - 31.2 = -1.2. That is why the branches
-        ' below test the sign of xr_a.
-        i = xc \ dxGrid + 1
+        ' The cell left of and above the point; a point on the far edge takes the last cell.
+        i = Math.Min(Int(xc / dxGrid), NxGrid - 2) + 1
         ' Depth is indexed from 1, so Depth(i, j) is the grid point at ((i-1)*dxGrid,
         ' (j-1)*dyGrid).
-        j = yc \ dyGrid + 1
+        j = Math.Min(Int(yc / dyGrid), NyGrid - 2) + 1
 
         xr_a = xc - (i - 1) * dxGrid
         yr_a = yc - (j - 1) * dyGrid
         tx = xr_a / dxGrid
         ty = yr_a / dyGrid
-        If xr_a >= 0 Then r1 = Depth(i, j) + tx * (Depth(i, j + 1) - Depth(i, j))
-        If xr_a < 0 Then r1 = Depth(i, j - 1) + tx * (Depth(i, j) - Depth(i, j - 1))
-        If yr_a >= 0 Then r2 = Depth(i + 1, j) + tx * (Depth(i + 1, j + 1) - Depth(i + 1, j))
-        If yr_a < 0 Then r2 = Depth(i, j) + tx * (Depth(i + 1, j) - Depth(i, j))
+        ' Bilinear: along x on rows j and j + 1, then along y.
+        r1 = Depth(i, j) + tx * (Depth(i + 1, j) - Depth(i, j))
+        r2 = Depth(i, j + 1) + tx * (Depth(i + 1, j + 1) - Depth(i, j + 1))
         ' Formatting with "###.##" rounds the depth to two decimals before it is stored back as a
         ' Double.
         depth_xy = Format((r1 + ty * (r2 - r1)), "###.##")

@@ -216,26 +216,16 @@ Partial Public Class Form6
         ContourLayoutPlot()
         x1 = xc * Xscale
         y1 = yc * Yscale
-        ' Cell indices are 1-based. For example, xc = 37 and dx = 10 give i = 4, xr_a = 7 and tx =
-        ' 0.7.
-        i = (xc \ dx) + 1
-        j = (yc \ dy) + 1
-        xr_a = xc - ((i - 1) * dx)
-        yr_a = yc - ((j - 1) * dy)
-        tx = xr_a / dx
-        ty = yr_a / dy
-        If xr_a >= 0 Then
-            r1 = Depth(i, j) + tx * (Depth(i, j + 1) - Depth(i, j))
-        End If
-        If xr_a < 0 Then
-            r1 = Depth(i, j - 1) + tx * (Depth(i, j) - Depth(i, j - 1))
-        End If
-        If yr_a >= 0 Then
-            r2 = Depth(i + 1, j) + tx * (Depth(i + 1, j + 1) - Depth(i + 1, j))
-        End If
-        If yr_a < 0 Then
-            r2 = Depth(i, j) + tx * (Depth(i + 1, j) - Depth(i, j))
-        End If
+        ' Grid cell indices are 1-based, the last cell for a point on the far edge. For example,
+        ' xc = 37 and dxGrid = 10 give i = 4, xr_a = 7 and tx = 0.7.
+        i = Math.Min(Int(xc / dxGrid), NxGrid - 2) + 1
+        j = Math.Min(Int(yc / dyGrid), NyGrid - 2) + 1
+        xr_a = xc - ((i - 1) * dxGrid)
+        yr_a = yc - ((j - 1) * dyGrid)
+        tx = xr_a / dxGrid
+        ty = yr_a / dyGrid
+        r1 = Depth(i, j) + tx * (Depth(i + 1, j) - Depth(i, j))
+        r2 = Depth(i, j + 1) + tx * (Depth(i + 1, j + 1) - Depth(i, j + 1))
         ' Format returns text that is converted back into the Double, so the shown depth keeps at
         ' most two decimals.
         depth_xy = Format(r1 + ty * (r2 - r1), "###.##")

@@ -20,8 +20,8 @@ Public Module Chain
         Return IO.File.ReadAllLines(Map & suffix)
     End Function
 
-    ''' <summary>Step 1, 確定 with answer 1: a new case with its .chart.</summary>
-    Public Function NewChart() As Global.ModelGen.Form2
+    ''' <summary>Step 1, 確定 with answer 1: a new case with its .chart and the given grid rows.</summary>
+    Public Function NewChart(Optional rows As String = "8") As Global.ModelGen.Form2
         NewWorkDir()
         Dim menu = Restart()
         menu.Show()
@@ -31,7 +31,7 @@ Public Module Chain
             bmp.Save("h.png", Imaging.ImageFormat.Png)
         End Using
         SetBoxes(f, "Fname", "h.png", "Map", Map, "Folder", "h", "ScreenX", "400", "ScreenY", "300",
-                 "Xlength", "400", "Ylength", "300", "GridY", "8")
+                 "Xlength", "400", "Ylength", "300", "GridY", rows)
         Press(f, "Button1", "1", "0")
         Return f
     End Function

@@ -99,6 +99,14 @@ Public Class MeshTests
         Assert.That(Rows(".SquareData_surface", "XYZ").Select(Function(p) Val(p(2))), [Is].All.EqualTo(0))
     End Sub
 
+    ' The bilinear depth of the .grid's 8 x 8 nodes (x outer) over the 400 x 300 chart at (x, y).
+    Private Shared Function GridDepth(x As Double, y As Double) As Double
+        Dim d = Lines(".grid").Select(Function(l) Val(l.Split(","c)(2))).ToArray()
+        Dim u = x * 7 / 400, v = y * 7 / 300, i = Math.Floor(u), j = Math.Floor(v)
+        u -= i : v -= j
+        Return (1 - v) * ((1 - u) * d(i * 8 + j) + u * d(i * 8 + 8 + j)) + v * ((1 - u) * d(i * 8 + j + 1) + u * d(i * 8 + 9 + j))
+    End Function
+
     <Test>
     Public Sub SquareButtonsRunOnTheSavedMesh()
         Dim sq = Menu.Form_Square
@@ -107,7 +115,7 @@ Public Class MeshTests
         Press(sq, "Node_plot", "1")
         Press(sq, "Any")
         ClickPicture(sq, 100, 130)
-        Assert.That(Val(Box(sq, "tb_z")), [Is].InRange(-12, -9))
+        Assert.That(Val(Box(sq, "tb_z")), [Is].EqualTo(GridDepth(100, 130)).Within(0.01))
         Press(sq, "Plot")
         Press(sq, "EndSquare")
         Assert.That(sq.Visible, [Is].False)

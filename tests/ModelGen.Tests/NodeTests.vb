@@ -65,7 +65,7 @@ Public Class NodeTests
         Dim left = Points(".outerBound_left")
         ' Surface 0 .. quay (5), bed back to x = 0 (4), zones up the offshore edge (2).
         Assert.That(right.Select(Function(p) p(0)), [Is].EqualTo({0, 80, 160, 230, 300, 240, 160, 80, 0, 0, 0}))
-        Assert.That(right.Skip(5).Select(Function(p) p(2)), [Is].EqualTo({-5.83, -10, -12, -12, -8, -4}))
+        Assert.That(right.Skip(5).Select(Function(p) p(2)), [Is].EqualTo({-5.67, -6.8, -11.2, -12, -8, -4}))
         ' From the quay's end back to x = 0, down the offshore edge, then the bed to the quay.
         Assert.That(left.Select(Function(p) p(0)), [Is].EqualTo({300, 230, 160, 80, 0, 0, 0, 0, 80, 160, 240}))
         Assert.That(left.Skip(5).Select(Function(p) p(2)), [Is].All.LessThan(0))
@@ -107,6 +107,22 @@ Public Class NodeClickTests
         Press(f, "Plot")
         Press(f, "EndNode")
         Assert.That(f.Visible, [Is].False)
+    End Sub
+
+    <Test>
+    Public Sub AGridOfAnyRowCountGivesDepthsUpToItsFarEdge()
+        ' 43 rows on the 300 px chart make cells of 7.14 px, which \ rounds down to 7. The search
+        ' for contours reaches 20 cell diagonals.
+        Dim f = NewChart("43")
+        Contour(f, "10", 60)
+        HarbourLine(f, append:=True)
+        Press(f, "Grid", "1", "1", "0", "12", "0.2", "20")
+        Press(f, "Any")
+        ClickPicture(f, 100, 300)
+        Assert.That(Val(Box(f, "WaterDepth")), [Is].InRange(-12, -5))
+        Step2(2)
+        Dim bed = Lines(".outerBound_bed").Select(Function(l) l.Split(","c)).Where(Function(p) p(1) = "300")
+        Assert.That(bed.Select(Function(p) Val(p(2))), Has.Some.LessThan(0).And.All.InRange(-12, 0))
     End Sub
 
     <Test>

@@ -104,6 +104,20 @@ Public Class SeaMapTests
     End Sub
 
     <Test>
+    Public Sub AnyDepthIsTheBilinearValueOfTheCell()
+        Dim f = NewChart()
+        ' 8 x 8 grid nodes, 400 / 7 px apart along x and 300 / 7 along y: (100, 130) lies 0.75 of
+        ' its cell along x and 0.03 along y.
+        For Each along In {"x", "y"}
+            IO.File.WriteAllLines(Map & ".grid", Enumerable.Range(0, 64).Select(
+                Function(k) $"{k \ 8 + 1},{k Mod 8 + 1},-{If(along = "x", k \ 8, k Mod 8)},GridDepth"))
+            Press(f, "Any")
+            ClickPicture(f, 100, 130)
+            Assert.That(Box(f, "WaterDepth"), [Is].EqualTo(If(along = "x", "-1.75", "-3.03")), along)
+        Next
+    End Sub
+
+    <Test>
     Public Sub PlotPerspectiveAndEndRunThrough()
         Dim f = Step1()
         Press(f, "Plot", "1", "1", "1", "1")
