@@ -237,8 +237,9 @@ Partial Public Class Form2
                         yy = y_contour(i, dki)
                         zz = -z_contour(i, dki)   '負深度
                         ' Inverse distance weighting gives dep = Σ(z/d) / Σ(1/d). Example: -10 at
-                        ' d=1 and -20 at d=3 give -16.667/1.333 = -12.5.
-                        dis = Math.Sqrt((xx - xc) * (xx - xc) + (yy - yc) * (yy - yc))
+                        ' d=1 and -20 at d=3 give -16.667/1.333 = -12.5. A contour point on the
+                        ' grid node counts as 0.001 away, so the node takes its depth.
+                        dis = Math.Max(Math.Sqrt((xx - xc) * (xx - xc) + (yy - yc) * (yy - yc)), 0.001)
                         If dis <= indexD Then
                             dkii += 1
                             c1 += zz / dis
