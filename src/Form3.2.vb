@@ -144,13 +144,14 @@ Partial Public Class Form3
         dyGrid = crty / (NyGrid - 1)
         dxGrid = crtx / (NxGrid - 1)
 
-        ' nin counts the layout lines after the first. With one line or fewer it stays 0.
-        If layoutline > 1 Then
+        ' nin counts the layout lines after the first, the inner boundaries of the surface and the
+        ' bed. With one line or fewer, and on faces 3 to 5, it stays 0.
+        If layoutline > 1 And Boundary <= 2 Then
             nin = layoutline - 1
         End If
 
-        If layoutline > 1 Then
-            innboundtotalN = 0
+        innboundtotalN = 0
+        If layoutline > 1 And Boundary <= 2 Then
             For i = 2 To layoutline
                 innboundtotalN += quaynode_dki(i)
             Next

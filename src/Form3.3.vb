@@ -341,7 +341,7 @@ Partial Public Class Form3
                 For i = 1 To Nzone
                     ii = i + Nl
                     x(ii) = 0.0#
-                    y(ii) = 0.0#
+                    y(ii) = crty
                     z(ii) = -depStart / (Nzone + 1) * i
                 Next i
             End If
@@ -349,7 +349,7 @@ Partial Public Class Form3
                 ' Bed nodes follow the Nzone column, numbered Nl+Nzone+1 onward.
                 ii = i + Nl + Nzone
                 x(ii) = dx * (i - 1)
-                y(ii) = 0.0#
+                y(ii) = crty
                 xc = x(ii)
                 yc = y(ii)
                 Call AnyDepth(xc, yc)

@@ -189,22 +189,25 @@ Partial Public Class Form3
                     ' (Counter + 1 odd) means outside, e.g. Counter = 1 keeps tmp = 1.
                     If (Counter + 1) Mod 2 = 1 Then tmp = 0 'the grid is outside the quaywall
 
-                    tmp1 = 1
+                    tmp1 = 0
                     If layoutline > 1 Then
                         For kk = 2 To layoutline
-                            For k = 1 To quaynode_dki(kk) - 1
+                            ' The ring is given by its corners, so the last edge closes it on
+                            ' the first.
+                            For k = 1 To quaynode_dki(kk)
                                 xtmp1 = x_quaynode(kk, k)
                                 ytmp1 = y_quaynode(kk, k)
-                                xtmp2 = x_quaynode(kk, k + 1)
-                                ytmp2 = y_quaynode(kk, k + 1)
+                                xtmp2 = x_quaynode(kk, k Mod quaynode_dki(kk) + 1)
+                                ytmp2 = y_quaynode(kk, k Mod quaynode_dki(kk) + 1)
                                 ' This is the cross-product sign of the point against edge k. Zero
-                                ' or negative clears tmp1. Exit For leaves only this edge loop, so
-                                ' later layouts are still scanned.
+                                ' or negative puts the point outside this layout. Exit For leaves
+                                ' only this edge loop, so later layouts are still scanned.
                                 If (ytmp1 - ppy) * (xtmp2 - ppx) <= (xtmp1 - ppx) * (ytmp2 - ppy) Then
-                                    tmp1 = 0
                                     Exit For
                                 End If
                             Next k
+                            ' No edge put it outside: the point lies inside this layout.
+                            If k > quaynode_dki(kk) Then tmp1 = 1
                         Next kk
                     End If
                     '*************************************end

@@ -224,6 +224,9 @@ Partial Public Class Form3
         If innerNodeN <> 0 Then
             If Boundary = 1 Then fname2 = Mapname + ".innerNode_surface"
             If Boundary = 2 Then fname2 = Mapname + ".innerNode_bed"
+            If Boundary = 3 Then fname2 = Mapname + ".innerNode_board"
+            If Boundary = 4 Then fname2 = Mapname + ".innerNode_right"
+            If Boundary = 5 Then fname2 = Mapname + ".innerNode_left"
             FileOpen(2, fname2, OpenMode.Input)
             For j = 1 To innerNodeN
                 str = LineInput(2)
@@ -235,6 +238,9 @@ Partial Public Class Form3
             FileClose(2)
             If Boundary = 1 Then fname2 = Mapname + ".innerNode_No_surface"
             If Boundary = 2 Then fname2 = Mapname + ".innerNode_No_bed"
+            If Boundary = 3 Then fname2 = Mapname + ".innerNode_No_board"
+            If Boundary = 4 Then fname2 = Mapname + ".innerNode_No_right"
+            If Boundary = 5 Then fname2 = Mapname + ".innerNode_No_left"
             FileOpen(2, fname2, OpenMode.Input)
             For i = 1 To innerNodeN
                 str = LineInput(2)

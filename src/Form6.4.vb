@@ -315,8 +315,7 @@ Partial Public Class Form6
         Next i
         FileClose(2)
 
-        ' Only the surface and the bed have inner boundaries.
-        If nin <> 0 And Boundary <= 2 Then
+        If nin <> 0 Then
             For i = 1 To nin
                 ' Assigning the Integer to str gives its decimal text. This makes a name such as
                 ' Mapname_1.innerBound_surface, and the number in the name matches row i of

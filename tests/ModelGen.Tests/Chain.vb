@@ -1,7 +1,7 @@
 ''' <summary>
 ''' The small chart that every step works on, made as a user makes it: a 400 x 300 image, one
-''' harbour line from the top edge to the bottom edge at x = 280..300, a square breakwater
-''' (layout line 2), two contours (10 m at x = 60, 6 m at x = 210) and the grid depths.
+''' harbour line from the top edge to the bottom edge at x = 280..300, two breakwaters (layout
+''' lines 2 and 3), two contours (10 m at x = 60, 6 m at x = 210) and the grid depths.
 ''' </summary>
 Public Module Chain
     Public Const Map As String = "h/h"
@@ -53,11 +53,11 @@ Public Module Chain
         Press(f, "Endd", "1", "OK", "1", "2", "2", "OK", "OK", "1", "2", "2", "OK")
     End Sub
 
-    ''' <summary>港形追加 of line 2, a square breakwater given by its four corners, with its quay nodes there.</summary>
-    Public Sub Breakwater(f As Form)
-        Press(f, "Harborappend", "2", "OK")
-        DrawLine(f, {{150, 100}, {150, 200}, {220, 200}, {220, 100}}, {"4", "4", "4", "4"})
-        Press(f, "Endd", "1", "OK", "2", "0", "0", "0", "OK")
+    ''' <summary>港形追加 of a layout line, a breakwater given by its four corners, with its quay nodes there.</summary>
+    Public Sub Breakwater(f As Form, line As Integer, corners(,) As Integer)
+        Press(f, "Harborappend", CStr(line), "OK")
+        DrawLine(f, corners, {"4", "4", "4", "4"})
+        Press(f, "Endd", "1", "OK", CStr(line), "0", "0", "0", "OK")
     End Sub
 
     ''' <summary>等深線 of one depth along x, closed with 單項確定.</summary>
@@ -80,7 +80,9 @@ Public Module Chain
         HarbourLine(f, append:=True)
         GridDepths(f)
         Press(f, "All_end")
-        Breakwater(f)
+        Breakwater(f, 2, {{150, 100}, {150, 200}, {220, 200}, {220, 100}})
+        Press(f, "All_end")
+        Breakwater(f, 3, {{60, 230}, {60, 260}, {100, 260}, {100, 230}})
         Press(f, "All_end")
         Return f
     End Function
@@ -90,7 +92,7 @@ Public Module Chain
         Dim menu = Ui.Menu
         Press(menu, "NodeGen")
         Dim f = menu.Form_Node
-        SetBoxes(f, "Fname", "h.png", "Map", Map, "Folder", "h", "tb_Boundary", CStr(face), "tb_Ny", "7", "tb_Nyb", "7",
+        SetBoxes(f, "Fname", "h.png", "Map", Map, "Folder", "h", "tb_Boundary", CStr(face), "tb_Ny", "11", "tb_Nyb", "11",
                  "tb_Nch", "4", "tb_Nzone", "2")
         Press(f, "Eenter")
         Press(f, "BoundaryNode", "0")

@@ -18,34 +18,38 @@ Public Class NodeTests
     <Test>
     Public Sub EnterWritesTheDimensionFile()
         Assert.That(Lines(".Dimension"), Has.Length.EqualTo(9).And.Member("10,maxlayoutline").And.Member("1000,lte"))
-        Assert.That(Box(f, "tb_Nx"), [Is].EqualTo("6"))
+        Assert.That(Box(f, "tb_Nx"), [Is].EqualTo("11"))
     End Sub
 
     <Test>
-    Public Sub SurfaceAndBedRunAroundTheQuayWithTheBreakwaterInside()
+    Public Sub SurfaceAndBedRunAroundTheQuayWithTheBreakwatersInside()
         For Each face In {"surface", "bed"}
             Dim outer = Points(".outerBound_" & face)
-            ' 7 nodes up the offshore edge, 3 along y = 0, the 7 quay nodes, 3 back along y = crty.
-            Assert.That(outer, Has.Length.EqualTo(20), face)
-            Assert.That(outer(10).Take(2), [Is].EqualTo({300, 0}), face)
-            Assert.That(outer(16).Take(2), [Is].EqualTo({300, 300}), face)
-            Assert.That(Lines("_1.innerBound_No_" & face).Select(Function(l) l.Split(","c)(0)), [Is].EqualTo({"21", "22", "23", "24"}))
-            Assert.That(Lines(".totalNode_" & face), Has.Member("20,outerboundN").And.Member("9,innerNodeN"))
+            ' 11 nodes up the offshore edge, 6 along y = 0, the 7 quay nodes, 6 back along y = crty.
+            Assert.That(outer, Has.Length.EqualTo(30), face)
+            Assert.That(outer(17).Take(2), [Is].EqualTo({300, 0}), face)
+            Assert.That(outer(23).Take(2), [Is].EqualTo({300, 300}), face)
+            Assert.That(Lines("_1.innerBound_No_" & face).Select(Function(l) l.Split(","c)(0)), [Is].EqualTo({"31", "32", "33", "34"}))
+            Assert.That(Lines("_2.innerBound_No_" & face).Select(Function(l) l.Split(","c)(0)), [Is].EqualTo({"35", "36", "37", "38"}))
+            Assert.That(Lines(".totalNode_" & face), Has.Member("30,outerboundN").And.Member("8,innboundtotalN").And.Member("49,innerNodeN"))
         Next
         Dim bed = Points(".outerBound_bed")
         Assert.That(bed(0)(2), [Is].EqualTo(-12), "the offshore edge lies at the start depth")
-        Assert.That(bed(13)(2), [Is].EqualTo(-8), "the quay node keeps its depth")
+        Assert.That(bed(20)(2), [Is].EqualTo(-8), "the quay node keeps its depth")
         Assert.That(Points(".outerBound_surface").Select(Function(p) p(2)), [Is].All.EqualTo(0))
     End Sub
 
     <Test>
-    Public Sub InteriorNodesLieInTheWaterOutsideTheBreakwater()
+    Public Sub InteriorNodesLieInTheWaterOutsideBothBreakwaters()
         For Each face In {"surface", "bed"}
             Dim inner = Points(".innerNode_" & face)
-            Assert.That(inner, Has.Length.EqualTo(9), face)
+            ' Of the 9 x 9 grid nodes, those beyond the quay, inside a breakwater or within the
+            ' cut-off of a quay node are left out; those beside a breakwater stay.
+            Assert.That(inner, Has.Length.EqualTo(49), face)
             For Each p In inner
-                Assert.That(p(0) > 0 And p(0) < 280 And p(1) > 0 And p(1) < 300, $"{face} {p(0)},{p(1)}")
+                Assert.That(p(0) > 0 And p(0) < 280 + 20 * Math.Abs(p(1) - 150) / 150 And p(1) > 0 And p(1) < 300, $"{face} {p(0)},{p(1)}")
                 Assert.That(p(0) >= 150 And p(0) <= 220 And p(1) >= 100 And p(1) <= 200, [Is].False, $"{face} {p(0)},{p(1)}")
+                Assert.That(p(0) >= 60 And p(0) <= 100 And p(1) >= 230 And p(1) <= 260, [Is].False, $"{face} {p(0)},{p(1)}")
             Next
         Next
         Assert.That(Points(".innerNode_bed").Select(Function(p) p(2)), [Is].All.LessThan(-5))
@@ -63,13 +67,25 @@ Public Class NodeTests
     Public Sub SideFacesRunFromTheOffshoreEdgeToTheQuayAndDownToTheBed()
         Dim right = Points(".outerBound_right")
         Dim left = Points(".outerBound_left")
-        ' Surface 0 .. quay (5), bed back to x = 0 (4), zones up the offshore edge (2).
-        Assert.That(right.Select(Function(p) p(0)), [Is].EqualTo({0, 80, 160, 230, 300, 240, 160, 80, 0, 0, 0}))
-        Assert.That(right.Skip(5).Select(Function(p) p(2)), [Is].EqualTo({-5.67, -6.8, -11.2, -12, -8, -4}))
+        ' Surface 0 .. quay (8), bed back to x = 0 (7), zones up the offshore edge (2).
+        Assert.That(right.Select(Function(p) p(0)), [Is].EqualTo({0, 40, 80, 120, 160, 200, 250, 300, 240, 200, 160, 120, 80, 40, 0, 0, 0}))
+        Assert.That(right.Skip(8).Select(Function(p) p(2)), [Is].EqualTo({-5.67, -5.89, -6.8, -9.6, -11.2, -12, -12, -8, -4}))
         ' From the quay's end back to x = 0, down the offshore edge, then the bed to the quay.
-        Assert.That(left.Select(Function(p) p(0)), [Is].EqualTo({300, 230, 160, 80, 0, 0, 0, 0, 80, 160, 240}))
-        Assert.That(left.Skip(5).Select(Function(p) p(2)), [Is].All.LessThan(0))
-        Assert.That(Lines(".outerBound_No_left"), [Is].EqualTo(Enumerable.Range(1, 11).Select(Function(k) $"{k},{k}")))
+        Assert.That(left.Select(Function(p) p(0)), [Is].EqualTo({300, 250, 200, 160, 120, 80, 40, 0, 0, 0, 0, 40, 80, 120, 160, 200, 240}))
+        Assert.That(left.Skip(8).Select(Function(p) p(2)), [Is].All.LessThan(0))
+        Assert.That(Lines(".outerBound_No_left"), [Is].EqualTo(Enumerable.Range(1, 17).Select(Function(k) $"{k},{k}")))
+        Assert.That(left.Select(Function(p) p(1)), [Is].All.EqualTo(300), "the left face lies on y = crty")
+    End Sub
+
+    <Test>
+    Public Sub NodePlotReadsBackTheSavedBoardAndSideFaces()
+        For face = 3 To 5
+            f = Step2(face)
+            Dim head = Lines(".totalNode_" & {"board", "right", "left"}(face - 3))
+            Assert.That({head(0), head(2)}, [Is].EqualTo({"0,NIN", "0,innboundtotalN"}), face.ToString())
+            Press(f, "Node_plot", "1")
+            Assert.That(Box(f, "tb_innerNodeN") & ",innerNodeN", [Is].EqualTo(head(3)), face.ToString())
+        Next
     End Sub
 End Class
 
@@ -111,8 +127,8 @@ Public Class NodeClickTests
 
     <Test>
     Public Sub AGridOfAnyRowCountGivesDepthsUpToItsFarEdge()
-        ' 43 rows on the 300 px chart make cells of 7.14 px, which \ rounds down to 7. The search
-        ' for contours reaches 20 cell diagonals.
+        ' 43 rows on the 300 px chart make cells of 7.14 px, which \ rounds down to 7, and grid
+        ' nodes on contour points. The search for contours reaches 20 cell diagonals.
         Dim f = NewChart("43")
         Contour(f, "10", 60)
         HarbourLine(f, append:=True)

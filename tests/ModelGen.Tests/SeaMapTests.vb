@@ -41,12 +41,12 @@ Public Class SeaMapTests
     Public Sub AppendAndRepairHarbourLines()
         Dim f = Step1()
         Assert.That(Lines("_2.layout"), [Is].EqualTo({"150,100,-4,1", "150,200,-4,2", "220,200,-4,3", "220,100,-4,4"}))
-        Assert.That(Lines(".chart"), Has.Member("2,layoutline").And.Member("4,layout_dki(2)").And.Member("4,quaynode_dki(2)"))
+        Assert.That(Lines(".chart"), Has.Member("3,layoutline").And.Member("4,layout_dki(2)").And.Member("4,quaynode_dki(3)"))
         Press(f, "Harborrepair", "2", "OK")
         DrawLine(f, {{150, 100}, {200, 150}, {150, 100}}, {"3", "3", "3"}, {"OK"})
         Press(f, "Endd", "0")
         Assert.That(Lines("_2.layout"), [Is].EqualTo({"150,100,-3,1", "200,150,-3,2", "150,100,-3,3"}))
-        Assert.That(Lines(".chart"), Has.Member("2,layoutline").And.Member("3,layout_dki(2)"))
+        Assert.That(Lines(".chart"), Has.Member("3,layoutline").And.Member("3,layout_dki(2)"))
     End Sub
 
     <Test>
@@ -72,8 +72,8 @@ Public Class SeaMapTests
         Dim f = Step1()
         IO.File.Delete(Map & ".chart")
         Press(f, "All_end")
-        Assert.That(Lines(".chart"), Has.Member("2,layoutline").And.Member("2,contourline"))
-        Assert.That(Box(f, "tb_layoutline"), [Is].EqualTo("2"))
+        Assert.That(Lines(".chart"), Has.Member("3,layoutline").And.Member("2,contourline"))
+        Assert.That(Box(f, "tb_layoutline"), [Is].EqualTo("3"))
     End Sub
 
     <Test>
