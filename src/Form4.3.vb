@@ -275,14 +275,16 @@ Partial Public Class Form4
     Private Sub BoundaryGen(ByVal jz As Integer, ByVal np As Integer)
         Dim jstart As Integer
 
-        inp = 0
-        For jstart = 1 To totalN + 3
+        ' The nodes go in by number, so the count goes on from the last node of the boundary before.
+        inp = NODE
+        For jstart = NODE + 1 To totalN + 3
             adres(jstart) = 0
         Next jstart
         For jstart = 1 To np
-            ' adres gives each boundary node its position in list and 0 to every other node.
+            ' adres gives each boundary node its position in list, 2 * inp on, and 0 to every
+            ' other node; the boundaries before keep theirs, at least 2 apart from these.
             ' Delaunay and Search read it to keep consecutive boundary nodes joined.
-            adres(list(jstart)) = jstart
+            adres(list(jstart)) = jstart + 2 * inp
         Next jstart
 
         js = list(1) : If NODE < js Then inp = inp + 1 : NODE = inp : Delaunay(jz, js)

@@ -462,6 +462,18 @@ Public Class Form5
         ' From here NELM counts the quads in VVSQ. VV and AD still describe the merged elements
         ' and no longer match it.
         NELM = nelm1
+        ' Each node of the quad mesh lists the quads that have it as a corner; jnb(p) must stay
+        ' within the second bound of nei.
+        For i = 1 To NODE
+            jnb(i) = 0
+        Next i
+        For i = 1 To NELM
+            For j = 1 To 4
+                p = VVSQ(i, j)
+                jnb(p) = jnb(p) + 1
+                nei(p, jnb(p)) = i
+            Next j
+        Next i
         tb_nelm4.Text = NELM
         tb_command1.Text = "四邊形元素生成完成"
     End Sub
@@ -511,12 +523,7 @@ Public Class Form5
             khen(i) = 0
         Next i
 
-        For i = 1 To NODE
-            jnb(i) = 0
-            For j = 1 To kcm
-                nei(i, j) = 0
-            Next j
-        Next i
+        ' jnb and nei already list the quads around each node, as Squmesh_Click made them.
 
         ' Rebuild quad adjacency from VVSQ. Each edge is stored as the ordered pair ka to kb, and
         ' a later element that walks the same edge as kb to ka is its neighbour. This needs all
@@ -557,15 +564,6 @@ L1:         Next k
                     fix(ja) = 1
                     fix(jb) = 1
                 End If
-            Next j
-        Next i
-
-        ' jnb(p) must stay within the second bound of nei.
-        For i = 1 To NELM
-            For j = 1 To 4
-                p = VVSQ(i, j)
-                jnb(p) = jnb(p) + 1
-                nei(p, jnb(p)) = i
             Next j
         Next i
 
@@ -741,8 +739,7 @@ L1:         Next k
             PrintLine(4, xx & "," & yy & "," & zz & "," & i & ",XYZ")
         Next i
 
-        ' Squmesh_Click does not fill jnb and nei, so they hold what TriAngleData or
-        ' Relocate_Click last wrote.
+        ' Squmesh_Click fills jnb and nei with the quads around each node.
         For i = 1 To NODE
             PrintLine(4, jnb(i) & "," & i & ",JNB")
         Next i

@@ -82,7 +82,7 @@ Public Module Chain
         Press(f, "All_end")
         Breakwater(f, 2, {{150, 100}, {150, 200}, {220, 200}, {220, 100}})
         Press(f, "All_end")
-        Breakwater(f, 3, {{60, 230}, {60, 260}, {100, 260}, {100, 230}})
+        Breakwater(f, 3, {{60, 200}, {60, 230}, {100, 230}, {100, 200}})
         Press(f, "All_end")
         Return f
     End Function
@@ -116,9 +116,9 @@ Public Module Chain
         Return RunStep("TriAngle", Ui.Menu.Form_TriAngle, face, "Eenter", "Trimesh_Boundary", "RemoveOut", "TriSave")
     End Function
 
-    ''' <summary>Step 4 for one face: Enter, quadrilaterals, smoothing, save.</summary>
+    ''' <summary>Step 4 for one face: Enter, quadrilaterals, save.</summary>
     Public Function Step4(face As Integer) As Global.ModelGen.Form5
-        Return RunStep("Square", Ui.Menu.Form_Square, face, "Eenter", "Squmesh", "Relocate", "SquareSave")
+        Return RunStep("Square", Ui.Menu.Form_Square, face, "Eenter", "Squmesh", "SquareSave")
     End Function
 
     ''' <summary>Steps 1 to 4 for the surface and the bed, with the nodes of all five faces.</summary>

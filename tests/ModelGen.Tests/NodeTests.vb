@@ -49,7 +49,7 @@ Public Class NodeTests
             For Each p In inner
                 Assert.That(p(0) > 0 And p(0) < 280 + 20 * Math.Abs(p(1) - 150) / 150 And p(1) > 0 And p(1) < 300, $"{face} {p(0)},{p(1)}")
                 Assert.That(p(0) >= 150 And p(0) <= 220 And p(1) >= 100 And p(1) <= 200, [Is].False, $"{face} {p(0)},{p(1)}")
-                Assert.That(p(0) >= 60 And p(0) <= 100 And p(1) >= 230 And p(1) <= 260, [Is].False, $"{face} {p(0)},{p(1)}")
+                Assert.That(p(0) >= 60 And p(0) <= 100 And p(1) >= 200 And p(1) <= 230, [Is].False, $"{face} {p(0)},{p(1)}")
             Next
         Next
         Assert.That(Points(".innerNode_bed").Select(Function(p) p(2)), [Is].All.LessThan(-5))

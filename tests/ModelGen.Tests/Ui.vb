@@ -32,9 +32,11 @@ Public Module Ui
         Return dir
     End Function
 
-    ''' <summary>Presses the button and answers each prompt it opens with the next reply.</summary>
+    ''' <summary>Presses the button, which a user must see enabled, and answers each prompt it opens with the next reply.</summary>
     Public Sub Press(form As Form, name As String, ParamArray replies() As String)
-        Run(replies, Sub() CType(form.Controls.Find(name, True)(0), Button).PerformClick())
+        Dim button = CType(form.Controls.Find(name, True)(0), Button)
+        Assert.That(button.Enabled And button.Visible, [Is].True, name & " is disabled or hidden")
+        Run(replies, Sub() button.PerformClick())
     End Sub
 
     ''' <summary>A mouse click at (x, y) on the form's picture box.</summary>
