@@ -143,25 +143,26 @@ Partial Public Class Form6
                 z_start(k) = dz * (i - 1)
 
                 ' A node gets 1 neighbouring element at the four corners of the bottom and top
-                ' layers, 2 along the rest of those two layers, and 4 everywhere else. The
-                ' neighbour loop below runs this many times per node.
+                ' layers, 2 along the rest of those two layers and of the two side columns, and 4
+                ' everywhere else. The neighbour loop below runs this many times per node.
                 start_jnb(k) = 4
                 If (k = 1 Or k = NyStart) Then start_jnb(k) = 1
                 If (k = NyStart * zone + 1 Or k = NyStart * (zone + 1)) Then start_jnb(k) = 1
                 If (k > 1 And k < NyStart) Then start_jnb(k) = 2
                 If (k > NyStart * zone + 1 And k < NyStart * (zone + 1)) Then start_jnb(k) = 2
+                If ((j = 1 Or j = NyStart) And i > 1 And i < zone + 1) Then start_jnb(k) = 2
             Next
         Next
         For i = 1 To zone
             For j = 1 To NyStart - 1
                 ' Elements are numbered layer by layer with NyStart - 1 per layer. With NyStart 5,
-                ' the element in layer 2, column 3 is number 7. The four corner indices below use
-                ' the same stride of NyStart - 1.
+                ' the element in layer 2, column 3 is number 7. Its four corners are the nodes
+                ' (j, i), (j, i + 1), (j + 1, i + 1) and (j + 1, i), numbered with the stride NyStart.
                 k = (i - 1) * (NyStart - 1) + j '節點編號
-                i1 = j + (i - 1) * (NyStart - 1)
-                i2 = j + i * (NyStart - 1)
-                i3 = j + 1 + i * (NyStart - 1)
-                i4 = j + 1 + (i - 1) * (NyStart - 1)
+                i1 = j + (i - 1) * NyStart
+                i2 = j + i * NyStart
+                i3 = j + 1 + i * NyStart
+                i4 = j + 1 + (i - 1) * NyStart
                 VVStart(k, 1) = i1 '節點逆時針儲存
                 VVStart(k, 2) = i2
                 VVStart(k, 3) = i3
@@ -176,14 +177,14 @@ Partial Public Class Form6
                 ' writes the same values.
                 For kk = 1 To start_jnb(k) '計算相鄰元素
                     If (i > 1 And i < zone + 1 And (j > 1 And j < NyStart)) Then
-                        start_nei(k, 1) = j + (NyStart - 1) * i
-                        start_nei(k, 2) = j + (NyStart - 1) * (i + 1)
-                        start_nei(k, 3) = j - 1 + (NyStart - 1) * (i + 1)
-                        start_nei(k, 4) = j - 1 + (NyStart - 1) * i
+                        start_nei(k, 1) = j + (NyStart - 1) * (i - 1)
+                        start_nei(k, 2) = j + (NyStart - 1) * (i - 2)
+                        start_nei(k, 3) = j - 1 + (NyStart - 1) * (i - 2)
+                        start_nei(k, 4) = j - 1 + (NyStart - 1) * (i - 1)
                     End If
                     If (i > 1 And i < zone + 1 And j = 1) Then
                         start_nei(k, 1) = (i - 1) * (NyStart - 1) + 1
-                        start_nei(k, 2) = i * (NyStart - 1) + 1
+                        start_nei(k, 2) = (i - 2) * (NyStart - 1) + 1
                     End If
                     If (i > 1 And i < zone + 1 And j = NyStart) Then
                         start_nei(k, 1) = i * (NyStart - 1)
@@ -194,25 +195,26 @@ Partial Public Class Form6
                         start_nei(k, 2) = j - 1
                     End If
                     If (j > 1 And j < NyStart And i = zone + 1) Then
-                        start_nei(k, 1) = (NyStart - 1) * zone + j
-                        start_nei(k, 2) = (NyStart - 1) * zone + j - 1
+                        start_nei(k, 1) = (NyStart - 1) * (zone - 1) + j
+                        start_nei(k, 2) = (NyStart - 1) * (zone - 1) + j - 1
                     End If
                 Next
 
                 ' Corner nodes touch a single element, so only slot 1 is set after the loop. With
                 ' NyStart 5 and zone 3, node 1 gets element 1, node 5 element 4, node 16 element
-                ' 13 and node 20 element 16.
+                ' 9 and node 20 element 12.
                 If (k = 1) Then start_nei(k, 1) = 1
                 If (k = NyStart) Then start_nei(k, 1) = NyStart - 1
-                If (k = zone * NyStart + 1) Then start_nei(k, 1) = zone * (NyStart - 1) + 1
-                If (k = (zone + 1) * NyStart) Then start_nei(k, 1) = (zone + 1) * (NyStart - 1)
+                If (k = zone * NyStart + 1) Then start_nei(k, 1) = (zone - 1) * (NyStart - 1) + 1
+                If (k = (zone + 1) * NyStart) Then start_nei(k, 1) = zone * (NyStart - 1)
             Next
         Next
         tb_command1.Text = "起始邊界綱格製作完成"
     End Sub
 
     Private Sub Bt_right_Click(sender As Object, e As EventArgs) Handles Bt_right.Click
-        Boundary = 4
+        ' The side faces stand on the bed's outer ring, which holds the depths.
+        Boundary = 2
         Call NodeGenData() '計算二維平面網格的Nx與Ny方向點數
         ' The right boundary takes NxRight consecutive plane nodes, starting at index pseudoN1.
         NxRight = pseudoN2 + 2
@@ -229,7 +231,7 @@ Partial Public Class Form6
                 ' Every right-boundary node lies on the edge y = 0.
                 y_right(k) = 0
                 ' Each layer takes the fraction (i - 1) / zone of the node's depth. For a depth of
-                ' 12 and zone 3, the layers sit at 0, 4, 8 and 12.
+                ' -12 and zone 3, the layers sit at 0, -4, -8 and -12.
                 z_right(k) = z(pseudoN1 - 1 + j) / zone * (i - 1)
 
                 right_jnb(k) = 4
@@ -237,15 +239,16 @@ Partial Public Class Form6
                 If (k = NxRight * zone + 1 Or k = NxRight * (zone + 1)) Then right_jnb(k) = 1
                 If (k > 1 And k < NxRight) Then right_jnb(k) = 2
                 If (k > NxRight * zone + 1 And k < NxRight * (zone + 1)) Then right_jnb(k) = 2
+                If ((j = 1 Or j = NxRight) And i > 1 And i < zone + 1) Then right_jnb(k) = 2
             Next
         Next
         For i = 1 To zone
             For j = 1 To NxRight - 1
                 k = (i - 1) * (NxRight - 1) + j '節點編號
-                i1 = j + (i - 1) * (NxRight - 1)
-                i2 = j + i * (NxRight - 1)
-                i3 = j + 1 + i * (NxRight - 1)
-                i4 = j + 1 + (i - 1) * (NxRight - 1)
+                i1 = j + (i - 1) * NxRight
+                i2 = j + i * NxRight
+                i3 = j + 1 + i * NxRight
+                i4 = j + 1 + (i - 1) * NxRight
                 VVRight(k, 1) = i1 '節點逆時針儲存
                 VVRight(k, 2) = i2
                 VVRight(k, 3) = i3
@@ -257,14 +260,14 @@ Partial Public Class Form6
                 k = (i - 1) * NxRight + j
                 For kk = 1 To right_jnb(k) '計算相鄰元素
                     If (i > 1 And i < zone + 1 And (j > 1 And j < NxRight)) Then
-                        right_nei(k, 1) = j + (NxRight - 1) * i
-                        right_nei(k, 2) = j + (NxRight - 1) * (i + 1)
-                        right_nei(k, 3) = j - 1 + (NxRight - 1) * (i + 1)
-                        right_nei(k, 4) = j - 1 + (NxRight - 1) * i
+                        right_nei(k, 1) = j + (NxRight - 1) * (i - 1)
+                        right_nei(k, 2) = j + (NxRight - 1) * (i - 2)
+                        right_nei(k, 3) = j - 1 + (NxRight - 1) * (i - 2)
+                        right_nei(k, 4) = j - 1 + (NxRight - 1) * (i - 1)
                     End If
                     If (i > 1 And i < zone + 1 And j = 1) Then
                         right_nei(k, 1) = (i - 1) * (NxRight - 1) + 1
-                        right_nei(k, 2) = i * (NxRight - 1) + 1
+                        right_nei(k, 2) = (i - 2) * (NxRight - 1) + 1
                     End If
                     If (i > 1 And i < zone + 1 And j = NxRight) Then
                         right_nei(k, 1) = i * (NxRight - 1)
@@ -275,22 +278,22 @@ Partial Public Class Form6
                         right_nei(k, 2) = j - 1
                     End If
                     If (j > 1 And j < NxRight And i = zone + 1) Then
-                        right_nei(k, 1) = (NxRight - 1) * zone + j
-                        right_nei(k, 2) = (NxRight - 1) * zone + j - 1
+                        right_nei(k, 1) = (NxRight - 1) * (zone - 1) + j
+                        right_nei(k, 2) = (NxRight - 1) * (zone - 1) + j - 1
                     End If
                 Next
 
                 If (k = 1) Then right_nei(k, 1) = 1
                 If (k = NxRight) Then right_nei(k, 1) = NxRight - 1
-                If (k = zone * NxRight + 1) Then right_nei(k, 1) = zone * (NxRight - 1) + 1
-                If (k = (zone + 1) * NxRight) Then right_nei(k, 1) = (zone + 1) * (NxRight - 1)
+                If (k = zone * NxRight + 1) Then right_nei(k, 1) = (zone - 1) * (NxRight - 1) + 1
+                If (k = (zone + 1) * NxRight) Then right_nei(k, 1) = zone * (NxRight - 1)
             Next
         Next
         tb_command1.Text = "右邊界綱格製作完成"
     End Sub
 
     Private Sub Bt_Harbor_Click(sender As Object, e As EventArgs) Handles Bt_Harbor.Click
-        Boundary = 1
+        Boundary = 2
         Call NodeGenData() '計算二維平面網格的Nx與Ny方向點數
         NxyHarbor = harborN3
         harborN = harborN3 * (zone + 1)
@@ -313,15 +316,16 @@ Partial Public Class Form6
                 If (k = NxyHarbor * zone + 1 Or k = NxyHarbor * (zone + 1)) Then harbor_jnb(k) = 1
                 If (k > 1 And k < NxyHarbor) Then harbor_jnb(k) = 2
                 If (k > NxyHarbor * zone + 1 And k < NxyHarbor * (zone + 1)) Then harbor_jnb(k) = 2
+                If ((j = 1 Or j = NxyHarbor) And i > 1 And i < zone + 1) Then harbor_jnb(k) = 2
             Next
         Next
         For i = 1 To zone
             For j = 1 To NxyHarbor - 1
                 k = (i - 1) * (NxyHarbor - 1) + j '節點編號
-                i1 = j + (i - 1) * (NxyHarbor - 1)
-                i2 = j + i * (NxyHarbor - 1)
-                i3 = j + 1 + i * (NxyHarbor - 1)
-                i4 = j + 1 + (i - 1) * (NxyHarbor - 1)
+                i1 = j + (i - 1) * NxyHarbor
+                i2 = j + i * NxyHarbor
+                i3 = j + 1 + i * NxyHarbor
+                i4 = j + 1 + (i - 1) * NxyHarbor
                 VVHarbor(k, 1) = i1 '節點逆時針儲存
                 VVHarbor(k, 2) = i2
                 VVHarbor(k, 3) = i3
@@ -333,14 +337,14 @@ Partial Public Class Form6
                 k = (i - 1) * NxyHarbor + j
                 For kk = 1 To harbor_jnb(k) '計算相鄰元素
                     If (i > 1 And i < zone + 1 And (j > 1 And j < NxyHarbor)) Then
-                        harbor_nei(k, 1) = j + (NxyHarbor - 1) * i
-                        harbor_nei(k, 2) = j + (NxyHarbor - 1) * (i + 1)
-                        harbor_nei(k, 3) = j - 1 + (NxyHarbor - 1) * (i + 1)
-                        harbor_nei(k, 4) = j - 1 + (NxyHarbor - 1) * i
+                        harbor_nei(k, 1) = j + (NxyHarbor - 1) * (i - 1)
+                        harbor_nei(k, 2) = j + (NxyHarbor - 1) * (i - 2)
+                        harbor_nei(k, 3) = j - 1 + (NxyHarbor - 1) * (i - 2)
+                        harbor_nei(k, 4) = j - 1 + (NxyHarbor - 1) * (i - 1)
                     End If
                     If (i > 1 And i < zone + 1 And j = 1) Then
                         harbor_nei(k, 1) = (i - 1) * (NxyHarbor - 1) + 1
-                        harbor_nei(k, 2) = i * (NxyHarbor - 1) + 1
+                        harbor_nei(k, 2) = (i - 2) * (NxyHarbor - 1) + 1
                     End If
                     If (i > 1 And i < zone + 1 And j = NxyHarbor) Then
                         harbor_nei(k, 1) = i * (NxyHarbor - 1)
@@ -351,22 +355,22 @@ Partial Public Class Form6
                         harbor_nei(k, 2) = j - 1
                     End If
                     If (j > 1 And j < NxyHarbor And i = zone + 1) Then
-                        harbor_nei(k, 1) = (NxyHarbor - 1) * zone + j
-                        harbor_nei(k, 2) = (NxyHarbor - 1) * zone + j - 1
+                        harbor_nei(k, 1) = (NxyHarbor - 1) * (zone - 1) + j
+                        harbor_nei(k, 2) = (NxyHarbor - 1) * (zone - 1) + j - 1
                     End If
                 Next
 
                 If (k = 1) Then harbor_nei(k, 1) = 1
                 If (k = NxyHarbor) Then harbor_nei(k, 1) = NxyHarbor - 1
-                If (k = zone * NxyHarbor + 1) Then harbor_nei(k, 1) = zone * (NxyHarbor - 1) + 1
-                If (k = (zone + 1) * NxyHarbor) Then harbor_nei(k, 1) = (zone + 1) * (NxyHarbor - 1)
+                If (k = zone * NxyHarbor + 1) Then harbor_nei(k, 1) = (zone - 1) * (NxyHarbor - 1) + 1
+                If (k = (zone + 1) * NxyHarbor) Then harbor_nei(k, 1) = zone * (NxyHarbor - 1)
             Next
         Next
         tb_command1.Text = "港池邊界綱格製作完成"
     End Sub
 
     Private Sub Bt_left_Click(sender As Object, e As EventArgs) Handles Bt_left.Click
-        Boundary = 5
+        Boundary = 2
         Call NodeGenData() '計算二維平面網格的Nx與Ny方向點數
         NxLeft = pseudoN4 + 2
         leftN = NxLeft * (zone + 1)
@@ -378,9 +382,10 @@ Partial Public Class Form6
         For i = 1 To zone + 1
             For j = 1 To NxLeft
                 k = (i - 1) * NxLeft + j
+                ' From the quay's end along y = crty back to x = 0.
                 If (j <> NxLeft) Then '計算外海邊界上 Left
-                    x_left(k) = x(pseudoN1 + pseudoN1 + harborN3 + j)
-                    z_left(k) = z(pseudoN1 + pseudoN1 + harborN3 - 1 + j) / zone * (i - 1)
+                    x_left(k) = x(pseudoN1 + pseudoN2 + harborN3 - 1 + j)
+                    z_left(k) = z(pseudoN1 + pseudoN2 + harborN3 - 1 + j) / zone * (i - 1)
                 End If
                 ' The last column is tied to x(1). Its depth per layer is -depStart / zone * (i -
                 ' 1), the same depth the start boundary gives each layer.
@@ -396,15 +401,16 @@ Partial Public Class Form6
                 If (k = NxLeft * zone + 1 Or k = NxLeft * (zone + 1)) Then left_jnb(k) = 1
                 If (k > 1 And k < NxLeft) Then left_jnb(k) = 2
                 If (k > NxLeft * zone + 1 And k < NxLeft * (zone + 1)) Then left_jnb(k) = 2
+                If ((j = 1 Or j = NxLeft) And i > 1 And i < zone + 1) Then left_jnb(k) = 2
             Next
         Next
         For i = 1 To zone
             For j = 1 To NxLeft - 1
                 k = (i - 1) * (NxLeft - 1) + j '節點編號
-                i1 = j + (i - 1) * (NxLeft - 1)
-                i2 = j + i * (NxLeft - 1)
-                i3 = j + 1 + i * (NxLeft - 1)
-                i4 = j + 1 + (i - 1) * (NxLeft - 1)
+                i1 = j + (i - 1) * NxLeft
+                i2 = j + i * NxLeft
+                i3 = j + 1 + i * NxLeft
+                i4 = j + 1 + (i - 1) * NxLeft
                 VVLeft(k, 1) = i1 '節點逆時針儲存
                 VVLeft(k, 2) = i2
                 VVLeft(k, 3) = i3
@@ -416,14 +422,14 @@ Partial Public Class Form6
                 k = (i - 1) * NxLeft + j
                 For kk = 1 To left_jnb(k) '計算相鄰元素
                     If (i > 1 And i < zone + 1 And (j > 1 And j < NxLeft)) Then
-                        left_nei(k, 1) = j + (NxLeft - 1) * i
-                        left_nei(k, 2) = j + (NxLeft - 1) * (i + 1)
-                        left_nei(k, 3) = j - 1 + (NxLeft - 1) * (i + 1)
-                        left_nei(k, 4) = j - 1 + (NxLeft - 1) * i
+                        left_nei(k, 1) = j + (NxLeft - 1) * (i - 1)
+                        left_nei(k, 2) = j + (NxLeft - 1) * (i - 2)
+                        left_nei(k, 3) = j - 1 + (NxLeft - 1) * (i - 2)
+                        left_nei(k, 4) = j - 1 + (NxLeft - 1) * (i - 1)
                     End If
                     If (i > 1 And i < zone + 1 And j = 1) Then
                         left_nei(k, 1) = (i - 1) * (NxLeft - 1) + 1
-                        left_nei(k, 2) = i * (NxLeft - 1) + 1
+                        left_nei(k, 2) = (i - 2) * (NxLeft - 1) + 1
                     End If
                     If (i > 1 And i < zone + 1 And j = NxLeft) Then
                         left_nei(k, 1) = i * (NxLeft - 1)
@@ -434,14 +440,14 @@ Partial Public Class Form6
                         left_nei(k, 2) = j - 1
                     End If
                     If (j > 1 And j < NxLeft And i = zone + 1) Then
-                        left_nei(k, 1) = (NxLeft - 1) * zone + j
-                        left_nei(k, 2) = (NxLeft - 1) * zone + j - 1
+                        left_nei(k, 1) = (NxLeft - 1) * (zone - 1) + j
+                        left_nei(k, 2) = (NxLeft - 1) * (zone - 1) + j - 1
                     End If
                 Next
                 If (k = 1) Then left_nei(k, 1) = 1
                 If (k = NxLeft) Then left_nei(k, 1) = NxLeft - 1
-                If (k = zone * NxLeft + 1) Then left_nei(k, 1) = zone * (NxLeft - 1) + 1
-                If (k = (zone + 1) * NxLeft) Then left_nei(k, 1) = (zone + 1) * (NxLeft - 1)
+                If (k = zone * NxLeft + 1) Then left_nei(k, 1) = (zone - 1) * (NxLeft - 1) + 1
+                If (k = (zone + 1) * NxLeft) Then left_nei(k, 1) = zone * (NxLeft - 1)
             Next
         Next
         tb_command1.Text = "左邊界綱格製作完成"

@@ -2,14 +2,24 @@ Partial Public Class Form6
     Inherits System.Windows.Forms.Form
 
     Private Sub Bt_Island_Click(sender As Object, e As EventArgs) Handles Bt_Island.Click
-        Boundary = 1
+        ' Each island stands on its breakwater's ring of the bed, which holds the depths.
+        Boundary = 2
         Call NodeGenData()
 
         ' Sized nin, so indices run 0 to nin and only 1 to nin are used. With nin = 0 the island
-        ' loop does not run.
+        ' loop does not run. The node arrays have room for the largest ring, closed, on every
+        ' layer, and keep every island.
         ReDim NxyIsland(nin)
         ReDim islandN(nin)
         ReDim islandE(nin)
+        ReDim island_jnb(nin, (innboundtotalN + 1) * (zone + 1))
+        ReDim island_nei(nin, (innboundtotalN + 1) * (zone + 1), 4)
+        ReDim x_island(nin, (innboundtotalN + 1) * (zone + 1))
+        ReDim y_island(nin, (innboundtotalN + 1) * (zone + 1))
+        ReDim z_island(nin, (innboundtotalN + 1) * (zone + 1))
+        ReDim VVIsland(nin, (innboundtotalN + 1) * (zone + 1), 4)
+        ' tmp is the node before the ring of island ii: the rings follow the outer boundary in turn.
+        tmp = outerboundN
         '///Island
         For ii = 1 To nin
             ' quaydepth_dki is read at ii + 1, so it needs at least nin + 1 entries. One node is
@@ -22,33 +32,27 @@ Partial Public Class Form6
             islandE(ii) = (NxyIsland(ii) - 1) * zone
             Node_inn.Text = islandN(ii)
             Elm_inn.Text = islandE(ii)
-            ReDim island_jnb(nin, islandN(ii))
-            ReDim island_nei(nin, islandN(ii), 4)
-            ReDim x_island(nin, islandN(ii))
-            ReDim y_island(nin, islandN(ii))
-            ReDim z_island(nin, islandN(ii))
-            ReDim VVIsland(nin, islandN(ii), 4)
             For i = 1 To zone + 1                   '///i is the layer counter
                 For j = 1 To NxyIsland(ii)          '///j is the layer node counter
                     If j <> NxyIsland(ii) Then
                         k = (i - 1) * NxyIsland(ii) + j
-                        x_island(ii, k) = x(outerboundN + j)
-                        y_island(ii, k) = y(outerboundN + j)
+                        x_island(ii, k) = x(tmp + j)
+                        y_island(ii, k) = y(tmp + j)
                         ' Depth is scaled linearly by layer. Layer 1 sits at 0 and layer zone + 1
                         ' at the full z. With zone = 4, layer 3 is at half of z.
-                        z_island(ii, k) = z(outerboundN + j) / zone * (i - 1)
+                        z_island(ii, k) = z(tmp + j) / zone * (i - 1)
                     End If
-                    ' On the first layer, k1 = 1, so the last node repeats the first node's
-                    ' coordinates.
+                    ' On every layer the last node repeats the coordinates of the ring's first
+                    ' node.
                     If j = NxyIsland(ii) Then
                         k = (i - 1) * NxyIsland(ii) + j
-                        k1 = (i - 1) * NxyIsland(ii) + 1
-                        x_island(ii, k) = x(outerboundN + k1)
-                        y_island(ii, k) = y(outerboundN + k1)
-                        z_island(ii, k) = z(outerboundN + k1) / zone * (i - 1)
+                        x_island(ii, k) = x(tmp + 1)
+                        y_island(ii, k) = y(tmp + 1)
+                        z_island(ii, k) = z(tmp + 1) / zone * (i - 1)
                     End If
                     ' jnb counts the elements around a node. The four corners of the layered strip
-                    ' get 1, nodes inside the first and last layers get 2, and all others keep 4.
+                    ' get 1, nodes inside the first and last layers and the two end columns get 2,
+                    ' and all others keep 4.
                     island_jnb(ii, k) = 4
                     If k = 1 Or k = NxyIsland(ii) Then
                         island_jnb(ii, k) = 1
@@ -62,6 +66,9 @@ Partial Public Class Form6
                     If k > ((NxyIsland(ii) * zone) + 1) And k < (NxyIsland(ii) * (zone + 1)) Then
                         island_jnb(ii, k) = 2
                     End If
+                    If (j = 1 Or j = NxyIsland(ii)) And i > 1 And i < zone + 1 Then
+                        island_jnb(ii, k) = 2
+                    End If
 
                 Next j
             Next i
@@ -71,12 +78,12 @@ Partial Public Class Form6
                     ' NxyIsland = 5, layer 1 holds elements 1 to 4 and layer 2 holds 5 to 8.
                     k = (i - 1) * (NxyIsland(ii) - 1) + j          '///k is the element counter
 
-                    ' For j = 1 and i = 1 with NxyIsland = 5, the corners are i1 = 1, i2 = 5, i3 =
-                    ' 6, i4 = 2.
-                    i1 = j + (i - 1) * (NxyIsland(ii) - 1)         '///i1 is the bottom left corner node number
-                    i2 = j + i * (NxyIsland(ii) - 1)               '///i2 is the bottom right corner node number
-                    i3 = j + 1 + i * (NxyIsland(ii) - 1)           '///i3 is the top right arner node number
-                    i4 = j + 1 + (i - 1) * (NxyIsland(ii) - 1)     '///i4 is the top left cornerr node number
+                    ' For j = 1 and i = 1 with NxyIsland = 5, the corners are i1 = 1, i2 = 6, i3 =
+                    ' 7, i4 = 2.
+                    i1 = j + (i - 1) * NxyIsland(ii)         '///i1 is the bottom left corner node number
+                    i2 = j + i * NxyIsland(ii)               '///i2 is the bottom right corner node number
+                    i3 = j + 1 + i * NxyIsland(ii)           '///i3 is the top right arner node number
+                    i4 = j + 1 + (i - 1) * NxyIsland(ii)     '///i4 is the top left cornerr node number
 
                     VVIsland(ii, k, 1) = i1
                     VVIsland(ii, k, 2) = i2
@@ -94,15 +101,15 @@ Partial Public Class Form6
                         ' Interior nodes list four element numbers, using the same NxyIsland - 1
                         ' stride as the element numbering above.
                         If i > 1 And i < zone + 1 And j > 1 And j < NxyIsland(ii) Then     '// top left element's top right node
-                            island_nei(ii, k, 1) = j + (NxyIsland(ii) - 1) * (i)
-                            island_nei(ii, k, 2) = j + (NxyIsland(ii) - 1) * (i + 1)        '/// top right element
-                            island_nei(ii, k, 3) = j - 1 + (NxyIsland(ii) - 1) * (i + 1)     '/// right element 
-                            island_nei(ii, k, 4) = j - 1 + (NxyIsland(ii) - 1) * (i)        '/// bottom right element  
+                            island_nei(ii, k, 1) = j + (NxyIsland(ii) - 1) * (i - 1)
+                            island_nei(ii, k, 2) = j + (NxyIsland(ii) - 1) * (i - 2)        '/// top right element
+                            island_nei(ii, k, 3) = j - 1 + (NxyIsland(ii) - 1) * (i - 2)     '/// right element 
+                            island_nei(ii, k, 4) = j - 1 + (NxyIsland(ii) - 1) * (i - 1)        '/// bottom right element  
                         End If
                         '// boundary one point
                         If (i > 1 And i < zone + 1 And j = 1) Then
                             island_nei(ii, k, 1) = (i - 1) * (NxyIsland(ii) - 1) + 1  '/// right
-                            island_nei(ii, k, 2) = (i) * (NxyIsland(ii) - 1) + 1  '/// top right
+                            island_nei(ii, k, 2) = (i - 2) * (NxyIsland(ii) - 1) + 1  '/// top right
                         End If
                         If (i > 1 And i < zone + 1 And j = NxyIsland(ii)) Then
                             island_nei(ii, k, 1) = (i) * (NxyIsland(ii) - 1)  '/// left 
@@ -113,8 +120,8 @@ Partial Public Class Form6
                             island_nei(ii, k, 2) = j - 1  '/// left
                         End If
                         If j > 1 And j < NxyIsland(ii) And i = zone + 1 Then
-                            island_nei(ii, k, 1) = (NxyIsland(ii) - 1) * zone + j      '/// top right
-                            island_nei(ii, k, 2) = (NxyIsland(ii) - 1) * zone + j - 1  '/// top left 
+                            island_nei(ii, k, 1) = (NxyIsland(ii) - 1) * (zone - 1) + j      '/// top right
+                            island_nei(ii, k, 2) = (NxyIsland(ii) - 1) * (zone - 1) + j - 1  '/// top left 
                         End If
                         '// end loop kk
                     Next kk
@@ -128,15 +135,16 @@ Partial Public Class Form6
                         island_nei(ii, k, 1) = NxyIsland(ii) - 1    '/// right 
                     End If
                     If k = (zone * NxyIsland(ii)) + 1 Then
-                        island_nei(ii, k, 1) = zone * (NxyIsland(ii) - 1) + 1 '/// bottom  left node 
+                        island_nei(ii, k, 1) = (zone - 1) * (NxyIsland(ii) - 1) + 1 '/// bottom  left node 
                     End If
                     If k = (zone + 1) * NxyIsland(ii) Then
-                        island_nei(ii, k, 1) = (zone + 1) * (NxyIsland(ii) - 1)  '/// bottom  right node 
+                        island_nei(ii, k, 1) = zone * (NxyIsland(ii) - 1)  '/// bottom  right node 
                     End If
 
                 Next j
             Next i
 
+            tmp += NxyIsland(ii) - 1
         Next ii
         tb_command1.Text = "離岸堤邊界綱格製作完成"
     End Sub

@@ -129,20 +129,86 @@ Public Class MeshTests
         Assert.That(sq.Visible, [Is].False)
     End Sub
 
+    ''' <summary>One block of the .Model: its header, nodes, node lists ("node,element") and elements.</summary>
+    Private Class Block
+        Public Head As String()
+        Public ReadOnly Xyz As New List(Of Double())
+        Public ReadOnly Counts As New List(Of String)
+        Public ReadOnly Around As New List(Of String)
+        Public ReadOnly Corners As New SortedDictionary(Of Integer, Integer())
+    End Class
+
+    Private Shared Function ModelBlocks() As List(Of Block)
+        Dim blocks As New List(Of Block)
+        For Each line In Lines(".Model").Skip(2)
+            Dim p = line.Split(","c), tag = p.Last(), b = blocks.LastOrDefault()
+            If tag = "Element" Then blocks.Add(New Block With {.Head = p})
+            If tag.StartsWith("xyz") Then b.Xyz.Add(p.Take(3).Select(Function(v) Val(v)).ToArray())
+            If tag.EndsWith("_jnb") Then b.Counts.Add(p(p.Length - 2) & "," & p(0))
+            If tag.EndsWith("_nei") Then b.Around.Add(p(p.Length - 3) & "," & p(0))
+            If tag.StartsWith("VV") Then
+                Dim e = CInt(p(p.Length - 3))
+                If Not b.Corners.ContainsKey(e) Then b.Corners(e) = New Integer(3) {}
+                b.Corners(e)(CInt(p(p.Length - 2)) - 1) = CInt(p(0))
+            End If
+        Next
+        Return blocks
+    End Function
+
     <Test>
     Public Sub TheModelHoldsEveryFaceWithTheCountsOfItsBoxes()
-        Dim heads = Lines(".Model").Where(Function(l) l.EndsWith("Node,Element")).ToList()
-        Dim boxes = {"surface", "bed", "start", "right", "Harbor", "left", "inn"}
-        Assert.That(heads, Has.Count.EqualTo(7))
-        For k = 0 To 6
-            Dim p = heads(k).Split(","c)
-            Assert.That(p(0), [Is].EqualTo(Box(model, "Node_" & boxes(k))), heads(k))
-            Assert.That(p(1), [Is].EqualTo(Box(model, "Elm_" & boxes(k))), heads(k))
+        Dim blocks = ModelBlocks()
+        ' Surface, bed, start, right, harbour, left and one island per breakwater.
+        Assert.That(blocks.Select(Function(b) b.Head(2)), [Is].EqualTo({"surface Node", "bed Node", "start Node", "right Node", "harbor Node", "left Node", "1", "2"}))
+        Dim boxes = {"surface", "bed", "start", "right", "Harbor", "left", "inn", "inn"}
+        For k = 0 To 7
+            Dim b = blocks(k)
+            Assert.That({b.Head(0), b.Head(1)}, [Is].EqualTo({CStr(b.Xyz.Count), CStr(b.Corners.Count)}), b.Head(2))
+            ' The island boxes show the last island.
+            If k <> 6 Then Assert.That({b.Head(0), b.Head(1)}, [Is].EqualTo({Box(model, "Node_" & boxes(k)), Box(model, "Elm_" & boxes(k))}), b.Head(2))
         Next
-        ' A face of NyStart nodes and zone layers: NyStart * (zone + 1) nodes, (NyStart - 1) * zone elements.
-        Assert.That(heads(2), [Does].StartWith("21,12,start"))
-        ' The island is the breakwater's ring of 4 nodes, closed, on 3 layers.
-        Assert.That(heads(6), [Does].StartWith("15,8,1,"))
+    End Sub
+
+    <Test>
+    Public Sub EveryModelNodeListsTheElementsThatUseIt()
+        For Each b In ModelBlocks()
+            Dim uses = b.Corners.SelectMany(Function(c) c.Value.Select(Function(n) n & "," & c.Key)).ToList()
+            Assert.That(b.Around, [Is].EquivalentTo(uses), b.Head(2))
+            Assert.That(b.Counts, [Is].EquivalentTo(uses.GroupBy(Function(u) u.Split(","c)(0)).Select(Function(g) g.Key & "," & g.Count())), b.Head(2))
+        Next
+    End Sub
+
+    <Test>
+    Public Sub EachVerticalFaceStandsOnItsEdgeFromTheSurfaceDownToTheBed()
+        Dim blocks = ModelBlocks()
+        ' The bed's depth at each node of its rings.
+        Dim bed = Lines(".totalNode_bed").Select(Function(l) l.Split(","c)).Where(Function(p) p.Last() = "outerbound" Or p.Last() = "innBound").
+            ToDictionary(Function(p) $"{Val(p(0))},{Val(p(1))}", Function(p) Val(p(2)))
+        Dim ring = Function(line As Integer) Lines($"_{line}.quaynode").Select(Function(l) l.Split(","c).Take(2).Select(Function(v) Val(v)).ToArray()).ToList()
+        Dim quay = ring(1)
+        For k = 2 To 7
+            Dim b = blocks(k), n = b.Xyz.Count \ 3, face = b.Head(2)
+            Dim top = b.Xyz.Take(n).ToList(), bottom = b.Xyz.Skip(2 * n).ToList()
+            ' Every layer stands under the first, from z = 0 down to the bed.
+            For i = 0 To 2
+                Assert.That(b.Xyz.Skip(i * n).Take(n).Select(Function(p) $"{p(0)},{p(1)}"), [Is].EqualTo(top.Select(Function(p) $"{p(0)},{p(1)}")), face)
+            Next
+            Assert.That(top.Select(Function(p) p(2)), [Is].All.EqualTo(0), face)
+            Assert.That(bottom.Select(Function(p) p(2)), [Is].EqualTo(bottom.Select(Function(p) If(k = 2, -12, bed($"{p(0)},{p(1)}")))).Within(0.01), face)
+            ' Element (j, i) joins nodes (j, i), (j, i + 1), (j + 1, i + 1) and (j + 1, i).
+            For Each c In b.Corners
+                Dim i = (c.Key - 1) \ (n - 1), j = (c.Key - 1) Mod (n - 1) + 1
+                Assert.That(c.Value, [Is].EqualTo({i * n + j, (i + 1) * n + j, (i + 1) * n + j + 1, i * n + j + 1}), $"{face} element {c.Key}")
+            Next
+            Dim xs = top.Select(Function(p) p(0)).ToList(), ys = top.Select(Function(p) p(1)).ToList()
+            Select Case k
+                Case 2 : Assert.That(xs, [Is].All.EqualTo(0)) : Assert.That(ys, [Is].Ordered.And.Contains(0.0).And.Contains(300.0))
+                Case 3 : Assert.That(ys, [Is].All.EqualTo(0)) : Assert.That(xs, [Is].Ordered) : Assert.That({xs.First(), xs.Last()}, [Is].EqualTo({0, quay.First()(0)}))
+                Case 4 : Assert.That(top.Select(Function(p) p.Take(2)), [Is].EqualTo(quay))
+                Case 5 : Assert.That(ys, [Is].All.EqualTo(300)) : Assert.That(xs, [Is].Ordered.Descending) : Assert.That({xs.First(), xs.Last()}, [Is].EqualTo({quay.Last()(0), 0}))
+                Case Else : Assert.That(top.Select(Function(p) p.Take(2)), [Is].EqualTo(ring(k - 4).Concat(ring(k - 4).Take(1))), face)
+            End Select
+        Next
     End Sub
 
     <Test>
