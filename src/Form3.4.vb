@@ -199,10 +199,12 @@ Partial Public Class Form3
                                 ytmp1 = y_quaynode(kk, k)
                                 xtmp2 = x_quaynode(kk, k Mod quaynode_dki(kk) + 1)
                                 ytmp2 = y_quaynode(kk, k Mod quaynode_dki(kk) + 1)
-                                ' This is the cross-product sign of the point against edge k. Zero
-                                ' or negative puts the point outside this layout. Exit For leaves
-                                ' only this edge loop, so later layouts are still scanned.
-                                If (ytmp1 - ppy) * (xtmp2 - ppx) <= (xtmp1 - ppx) * (ytmp2 - ppy) Then
+                                ' This is the cross-product sign of the point against edge k.
+                                ' Negative puts the point outside this layout; on the edge it
+                                ' counts as inside, as the mesh takes no node on a boundary edge.
+                                ' Exit For leaves only this edge loop, so later layouts are still
+                                ' scanned.
+                                If (ytmp1 - ppy) * (xtmp2 - ppx) < (xtmp1 - ppx) * (ytmp2 - ppy) Then
                                     Exit For
                                 End If
                             Next k

@@ -31,7 +31,7 @@ Public Class NodeTests
             Assert.That(outer(23).Take(2), [Is].EqualTo({300, 300}), face)
             Assert.That(Lines("_1.innerBound_No_" & face).Select(Function(l) l.Split(","c)(0)), [Is].EqualTo({"31", "32", "33", "34"}))
             Assert.That(Lines("_2.innerBound_No_" & face).Select(Function(l) l.Split(","c)(0)), [Is].EqualTo({"35", "36", "37", "38"}))
-            Assert.That(Lines(".totalNode_" & face), Has.Member("30,outerboundN").And.Member("8,innboundtotalN").And.Member("49,innerNodeN"))
+            Assert.That(Lines(".totalNode_" & face), Has.Member("30,outerboundN").And.Member("8,innboundtotalN").And.Member("46,innerNodeN"))
         Next
         Dim bed = Points(".outerBound_bed")
         Assert.That(bed(0)(2), [Is].EqualTo(-12), "the offshore edge lies at the start depth")
@@ -43,13 +43,13 @@ Public Class NodeTests
     Public Sub InteriorNodesLieInTheWaterOutsideBothBreakwaters()
         For Each face In {"surface", "bed"}
             Dim inner = Points(".innerNode_" & face)
-            ' Of the 9 x 9 grid nodes, those beyond the quay, inside a breakwater or within the
-            ' cut-off of a quay node are left out; those beside a breakwater stay.
-            Assert.That(inner, Has.Length.EqualTo(49), face)
+            ' Of the 9 x 9 grid nodes, those beyond the quay, inside or on a breakwater or within
+            ' the cut-off of a quay node are left out; those beside a breakwater stay.
+            Assert.That(inner, Has.Length.EqualTo(46), face)
             For Each p In inner
                 Assert.That(p(0) > 0 And p(0) < 280 + 20 * Math.Abs(p(1) - 150) / 150 And p(1) > 0 And p(1) < 300, $"{face} {p(0)},{p(1)}")
                 Assert.That(p(0) >= 150 And p(0) <= 220 And p(1) >= 100 And p(1) <= 200, [Is].False, $"{face} {p(0)},{p(1)}")
-                Assert.That(p(0) >= 60 And p(0) <= 100 And p(1) >= 200 And p(1) <= 230, [Is].False, $"{face} {p(0)},{p(1)}")
+                Assert.That(Math.Abs(p(0) - 100) / 40 + Math.Abs(p(1) - 225) / 30 <= 1, [Is].False, $"{face} {p(0)},{p(1)}")
             Next
         Next
         Assert.That(Points(".innerNode_bed").Select(Function(p) p(2)), [Is].All.LessThan(-5))
