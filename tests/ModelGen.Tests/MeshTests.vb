@@ -187,14 +187,14 @@ Public Class MeshTests
         Dim ring = Function(line As Integer) Lines($"_{line}.quaynode").Select(Function(l) l.Split(","c).Take(2).Select(Function(v) Val(v)).ToArray()).ToList()
         Dim quay = ring(1)
         For k = 2 To 7
-            Dim b = blocks(k), n = b.Xyz.Count \ 3, face = b.Head(2)
+            Dim b = blocks(k), n = b.Xyz.Count \ 3, face = b.Head(2), start = k = 2
             Dim top = b.Xyz.Take(n).ToList(), bottom = b.Xyz.Skip(2 * n).ToList()
             ' Every layer stands under the first, from z = 0 down to the bed.
             For i = 0 To 2
                 Assert.That(b.Xyz.Skip(i * n).Take(n).Select(Function(p) $"{p(0)},{p(1)}"), [Is].EqualTo(top.Select(Function(p) $"{p(0)},{p(1)}")), face)
             Next
             Assert.That(top.Select(Function(p) p(2)), [Is].All.EqualTo(0), face)
-            Assert.That(bottom.Select(Function(p) p(2)), [Is].EqualTo(bottom.Select(Function(p) If(k = 2, -12, bed($"{p(0)},{p(1)}")))).Within(0.01), face)
+            Assert.That(bottom.Select(Function(p) p(2)), [Is].EqualTo(bottom.Select(Function(p) If(start, -12, bed($"{p(0)},{p(1)}")))).Within(0.01), face)
             ' Element (j, i) joins nodes (j, i), (j, i + 1), (j + 1, i + 1) and (j + 1, i).
             For Each c In b.Corners
                 Dim i = (c.Key - 1) \ (n - 1), j = (c.Key - 1) Mod (n - 1) + 1
