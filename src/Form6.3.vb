@@ -12,12 +12,13 @@ Partial Public Class Form6
         ReDim NxyIsland(nin)
         ReDim islandN(nin)
         ReDim islandE(nin)
-        ReDim island_jnb(nin, (innboundtotalN + 1) * (zone + 1))
-        ReDim island_nei(nin, (innboundtotalN + 1) * (zone + 1), 4)
-        ReDim x_island(nin, (innboundtotalN + 1) * (zone + 1))
-        ReDim y_island(nin, (innboundtotalN + 1) * (zone + 1))
-        ReDim z_island(nin, (innboundtotalN + 1) * (zone + 1))
-        ReDim VVIsland(nin, (innboundtotalN + 1) * (zone + 1), 4)
+        Dim most As Integer = (innboundtotalN + 1) * (zone + 1)
+        ReDim island_jnb(nin, most)
+        ReDim island_nei(nin, most, 4)
+        ReDim x_island(nin, most)
+        ReDim y_island(nin, most)
+        ReDim z_island(nin, most)
+        ReDim VVIsland(nin, most, 4)
         ' tmp is the node before the ring of island ii: the rings follow the outer boundary in turn.
         tmp = outerboundN
         '///Island
