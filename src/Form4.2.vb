@@ -123,7 +123,7 @@ Partial Public Class Form4
         ReDim ienb(lte + 0, 3), enb(lte + 0, 3), jeea(lte + 0, 3), jeeb(lte + 0, 3)
         ReDim nsra(lte + 2 + 0), nsrb(lte + 2 + 0), jhen(2 * lte + 1 + 0), iad(2 * lte + 1 + 0), ien(lte + 0, 3), jee(lte + 0, 3)
         ReDim jstack(lte + 2 + 0), jnb(NT21), fix(totalN + 0), nedg(NT21)
-        ReDim kstack(NT21), stack(totalN), kv(NT21), ibr(NT21), adres(totalN + 3), mapp(NT21)
+        ReDim kstack(NT21), stack(totalN), kv(NT21), ibr(NT21), adres(totalN + 3), ringEnd(totalN + 3), mapp(NT21)
         ReDim area(totalN + 3), angl(NT21)
         ReDim list(totalN)
 

@@ -118,23 +118,23 @@ Partial Public Class Form4
 
         If ia <> 0 Then
             ' An edge is queued for a flip test only when the opposite triangle is in the same
-            ' region and the edge is not a constrained boundary edge. Positions 4 and 5 block the
-            ' flip; positions 4 and 6, or 4 and 0, do not.
+            ' region and the edge is not a constrained boundary edge. Positions 4 and 5, or a ring's
+            ' first and last node, block the flip; positions 4 and 6, or 4 and 0, do not.
             ms = adres(v1) * adres(v2) : df = Math.Abs(adres(v1) - adres(v2))
             'v1v2edge
-            If areaNo(ia) = jz And (ms = 0 Or df <> 1) Then topstack += 1 : stack(topstack) = Push(it)
+            If areaNo(ia) = jz And (ms = 0 Or df <> 1 And ringEnd(v1) <> v2) Then topstack += 1 : stack(topstack) = Push(it)
         End If
 
         If ib <> 0 Then
             iedge = Edge(ib, it) : AD(ib, iedge) = NELM - 1
             ms = adres(v2) * adres(v3) : df = Math.Abs(adres(v2) - adres(v3))
-            If areaNo(ib) = jz And (ms = 0 Or df <> 1) Then topstack += 1 : stack(topstack) = Push(NELM - 1)
+            If areaNo(ib) = jz And (ms = 0 Or df <> 1 And ringEnd(v2) <> v3) Then topstack += 1 : stack(topstack) = Push(NELM - 1)
         End If
 
         If ic <> 0 Then
             iedge = Edge(ic, it) : AD(ic, iedge) = NELM
             ms = adres(v3) * adres(v1) : df = Math.Abs(adres(v3) - adres(v1))
-            If areaNo(ic) = jz And (ms = 0 Or df <> 1) Then topstack += 1 : stack(topstack) = Push(NELM)
+            If areaNo(ic) = jz And (ms = 0 Or df <> 1 And ringEnd(v3) <> v1) Then topstack += 1 : stack(topstack) = Push(NELM)
         End If
 
         Do While topstack > 0
@@ -158,13 +158,13 @@ Partial Public Class Form4
                 If ia <> 0 Then
                     iedge = Edge(ia, ir) : AD(ia, iedge) = il
                     ms = adres(v2) * adres(v3) : df = Math.Abs(adres(v2) - adres(v3))
-                    If areaNo(ia) = jz And (ms = 0 Or df <> 1) Then topstack += 1 : stack(topstack) = Push(il)
+                    If areaNo(ia) = jz And (ms = 0 Or df <> 1 And ringEnd(v2) <> v3) Then topstack += 1 : stack(topstack) = Push(il)
                 End If
 
                 If ib <> 0 Then
                     ms = adres(v3) * adres(v1) : df = Math.Abs(adres(v3) - adres(v1))
                     'v3v1edge
-                    If areaNo(ib) = jz And (ms = 0 Or df <> 1) Then topstack += 1 : stack(topstack) = Push(ir)
+                    If areaNo(ib) = jz And (ms = 0 Or df <> 1 And ringEnd(v3) <> v1) Then topstack += 1 : stack(topstack) = Push(ir)
                 End If
 
                 If ic <> 0 Then
@@ -278,18 +278,20 @@ Partial Public Class Form4
         ' The nodes go in by number, so the count goes on from the last node of the boundary before.
         inp = NODE
         For jstart = NODE + 1 To totalN + 3
-            adres(jstart) = 0
+            adres(jstart) = 0 : ringEnd(jstart) = 0
         Next jstart
         For jstart = 1 To np
             ' adres gives each boundary node its position in list, 2 * inp on, and 0 to every
             ' other node; the boundaries before keep theirs, at least 2 apart from these.
-            ' Delaunay and Search read it to keep consecutive boundary nodes joined.
+            ' Delaunay and Search read it to keep consecutive boundary nodes joined, and ringEnd
+            ' to keep the closing side, from the last node back to the first, joined as well.
             adres(list(jstart)) = jstart + 2 * inp
         Next jstart
+        ringEnd(list(1)) = list(np) : ringEnd(list(np)) = list(1)
 
         js = list(1) : If NODE < js Then inp = inp + 1 : NODE = inp : Delaunay(jz, js)
 
-        For jstart = 1 To np - 1
+        For jstart = 1 To np
             p = list(jstart Mod np + 1) : q = list(jstart)
             If p > NODE Then inp = inp + 1 : NODE = inp : Delaunay(jz, p)
 
@@ -330,10 +332,10 @@ Partial Public Class Form4
         For jstart = 1 To jnb(q)
             ielm = nei(q, jstart) : j = Vert(ielm, q) : ja = j Mod 3 + 1 : jb = ja Mod 3 + 1
             ' From each triangle around q the search steps across the edge opposite q, unless that
-            ' edge joins consecutive boundary nodes.
+            ' edge joins consecutive boundary nodes or a ring's first and last node.
             ia = VV(ielm, ja) : ib = VV(ielm, jb) : df = Math.Abs(adres(ia) - adres(ib)) : ms = adres(ia) * adres(ib)
 
-            If df <> 1 Or ms = 0 Then
+            If df <> 1 And ringEnd(ia) <> ib Or ms = 0 Then
                 jelm = AD(ielm, ja)
 
                 If jelm <> 0 Then
@@ -365,7 +367,7 @@ Partial Public Class Form4
             For j = 1 To 3
                 ja = j Mod 3 + 1 : ia = VV(ielm, j) : ib = VV(ielm, ja) : df = Math.Abs(adres(ia) - adres(ib)) : ms = adres(ia) * adres(ib)
 
-                If df <> 1 Or ms = 0 Then
+                If df <> 1 And ringEnd(ia) <> ib Or ms = 0 Then
                     jelm = AD(ielm, j)
 
                     If jelm <> 0 Then
@@ -395,7 +397,7 @@ Partial Public Class Form4
                 If ibr(jr) <> 0 Then
                     ja = j Mod 3 + 1 : ia = VV(jelm, j) : ib = VV(jelm, ja) : df = Math.Abs(adres(ia) - adres(ib)) : ms = adres(ia) * adres(ib)
 
-                    If df <> 1 Or ms = 0 Then
+                    If df <> 1 And ringEnd(ia) <> ib Or ms = 0 Then
                         If ibr(jr) < min Then
                             kelm = jr : min = ibr(jr)
                         End If

@@ -483,6 +483,8 @@ Partial Public Class Form4
     Public kv() As Integer
     Public ibr() As Integer
     Public adres() As Integer
+    ''' <summary>For the first and the last node of a ring, the node at the other end of its closing side.</summary>
+    Public ringEnd() As Integer
     ''' <summary>
     ''' Like str, this field hides the runtime Fix function inside the class. Use Conversion.Fix by
     ''' its full name, or Math.Truncate, to truncate toward zero.

@@ -1,8 +1,9 @@
 ''' <summary>
 ''' The small chart that every step works on, made as a user makes it: a 400 x 300 image, one
 ''' harbour line from the top edge to the bottom edge at x = 280..300, two breakwaters (layout
-''' lines 2 and 3: a square and a diamond whose edges pass through grid nodes), two contours
-''' (10 m at x = 60, 6 m at x = 210) and the grid depths.
+''' lines 2 and 3: a rectangle whose closing side, from (220, 95) back to (150, 95), passes 5 px
+''' below the grid node (200, 90), and a diamond whose edges pass through grid nodes), two
+''' contours (10 m at x = 60, 6 m at x = 210) and the grid depths.
 ''' </summary>
 Public Module Chain
     Public Const Map As String = "h/h"
@@ -81,7 +82,7 @@ Public Module Chain
         HarbourLine(f, append:=True)
         GridDepths(f)
         Press(f, "All_end")
-        Breakwater(f, 2, {{150, 100}, {150, 200}, {220, 200}, {220, 100}})
+        Breakwater(f, 2, {{150, 95}, {150, 200}, {220, 200}, {220, 95}})
         Press(f, "All_end")
         Breakwater(f, 3, {{100, 195}, {60, 225}, {100, 255}, {140, 225}})
         Press(f, "All_end")

@@ -50,8 +50,8 @@ Public Class MeshTests
                 Assert.That(cx, [Is].LessThan(QuayX(cy)), $"{face} triangle {String.Join(" ", t)} beyond the quay")
                 covered += Math.Abs(Area(corners))
             Next
-            ' The water, 87000 px² inside the quay less the breakwaters' 7000 and 2400, is covered once.
-            Assert.That(covered, [Is].EqualTo(77600).Within(0.5), face)
+            ' The water, 87000 px² inside the quay less the breakwaters' 7350 and 2400, is covered once.
+            Assert.That(covered, [Is].EqualTo(77250).Within(0.5), face)
             ' Each node lists the kept elements around it, and only those.
             Dim vv = Rows(".TriDATA_" & face, "VV").ToDictionary(Function(p) p(3), Function(p) p.Take(3).ToArray())
             For Each nb In Rows(".TriDATA_" & face, "NEI")
@@ -89,7 +89,7 @@ Public Class MeshTests
             Assert.That(quads.Count, [Is].InRange(triangles * 3 \ 2 * 2, triangles * 3), face)
             Assert.That(quads.SelectMany(Function(q) q), [Is].All.InRange(1, xyz.Count), face)
             Dim covered = quads.Sum(Function(q) Math.Abs(Area(q.Select(Function(n) xyz(n)).ToList())))
-            Assert.That(covered, [Is].EqualTo(77600).Within(0.5), face)
+            Assert.That(covered, [Is].EqualTo(77250).Within(0.5), face)
             ' A midpoint is made once for an edge that two elements share.
             Dim places = xyz.Values.Select(Function(p) $"{p(0):0.0},{p(1):0.0}").ToList()
             Assert.That(places, [Is].Unique, face)

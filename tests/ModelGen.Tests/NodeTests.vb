@@ -48,7 +48,7 @@ Public Class NodeTests
             Assert.That(inner, Has.Length.EqualTo(46), face)
             For Each p In inner
                 Assert.That(p(0) > 0 And p(0) < 280 + 20 * Math.Abs(p(1) - 150) / 150 And p(1) > 0 And p(1) < 300, $"{face} {p(0)},{p(1)}")
-                Assert.That(p(0) >= 150 And p(0) <= 220 And p(1) >= 100 And p(1) <= 200, [Is].False, $"{face} {p(0)},{p(1)}")
+                Assert.That(p(0) >= 150 And p(0) <= 220 And p(1) >= 95 And p(1) <= 200, [Is].False, $"{face} {p(0)},{p(1)}")
                 Assert.That(Math.Abs(p(0) - 100) / 40 + Math.Abs(p(1) - 225) / 30 <= 1, [Is].False, $"{face} {p(0)},{p(1)}")
             Next
         Next

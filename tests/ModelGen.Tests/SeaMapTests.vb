@@ -40,7 +40,7 @@ Public Class SeaMapTests
     <Test>
     Public Sub AppendAndRepairHarbourLines()
         Dim f = Step1()
-        Assert.That(Lines("_2.layout"), [Is].EqualTo({"150,100,-4,1", "150,200,-4,2", "220,200,-4,3", "220,100,-4,4"}))
+        Assert.That(Lines("_2.layout"), [Is].EqualTo({"150,95,-4,1", "150,200,-4,2", "220,200,-4,3", "220,95,-4,4"}))
         Assert.That(Lines(".chart"), Has.Member("3,layoutline").And.Member("4,layout_dki(2)").And.Member("4,quaynode_dki(3)"))
         Press(f, "Harborrepair", "2", "OK")
         DrawLine(f, {{150, 100}, {200, 150}, {150, 100}}, {"3", "3", "3"}, {"OK"})
