@@ -32,6 +32,7 @@ Partial Public Class Form2
                 MessageBox.Show("在正確點按滑鼠左鍵")
                 brush.Color = PictureBox1.BackColor
                 g.FillEllipse(brush, e.X, e.Y, dot, dot)
+                brush.Color = Color.Black
             Else
                 g.DrawLine(pen, xc, yc, e.X, e.Y)  '畫線段
                 g.FillEllipse(brush, xc, yc, dot, dot)
@@ -46,11 +47,11 @@ Partial Public Class Form2
 
                 str = InputBox("鍵入該點水深(m)", "鍵入該點水深(m)，海岸線或外海防波堤為該點水深，港內碼頭為設計水深：", "")
 
-                ' If the input is empty and the user answers Yes, the segment is already drawn and
-                ' x_layout/y_layout already hold the point. Only the depth, the file line and the
-                ' counts are skipped.
+                ' If the input is empty and the user answers Yes, the segment is already drawn, but
+                ' the point is dropped: dki goes back, so the count still matches the file lines.
                 If (str = "" Or Len(Trim(str)) = 0) Then
                     If MsgBox("未輸入資料，是否結束？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "結束詢問") = MsgBoxResult.Yes Then
+                        dki -= 1
                         Exit Sub
                     End If
                 End If
@@ -80,6 +81,7 @@ Partial Public Class Form2
                 MessageBox.Show("在正確點按滑鼠左鍵")
                 brush.Color = PictureBox1.BackColor
                 g.FillEllipse(brush, e.X, e.Y, dot, dot)
+                brush.Color = Color.Black
             Else
                 g.DrawLine(pen, xc, yc, e.X, e.Y)  '畫線段
                 g.FillEllipse(brush, xc, yc, dot, dot)
@@ -87,23 +89,24 @@ Partial Public Class Form2
                 yc = e.Y
                 dki += 1
 
-                x_layout(layoutline, dki) = xc
-                y_layout(layoutline, dki) = yc
+                x_layout(layoutline_append, dki) = xc
+                y_layout(layoutline_append, dki) = yc
 
                 str = InputBox("鍵入該點水深(m)", "鍵入該點水深(m)，海岸線或外海防波堤為該點水深，港內碼頭為設計水深：", "")
 
                 If (str = "" Or Len(Trim(str)) = 0) Then
                     If MsgBox("未輸入資料，是否結束？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "結束詢問") = MsgBoxResult.Yes Then
+                        dki -= 1
                         Exit Sub
                     End If
                 End If
 
-                z_layout(layoutline, dki) = -Val(str)
+                z_layout(layoutline_append, dki) = -Val(str)
                 PrintLine(2, xc & "," & yc & "," & -Val(str) & "," & dki)
                 CooriX.Text = Format(xc, "###0")
                 CooriY.Text = Format(yc, "###0")
                 WaterDepth.Text = Format(-Val(str), "####.##")
-                layout_dki(layoutline) = dki
+                layout_dki(layoutline_append) = dki
                 tb_number.Text = dki
                 Call DataSave()
                 layoutcount = layoutline
@@ -133,6 +136,7 @@ Partial Public Class Form2
 
                 If (str = "" Or Len(Trim(str)) = 0) Then
                     If MsgBox("未輸入資料，是否結束？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "結束詢問") = MsgBoxResult.Yes Then
+                        dki -= 1
                         Exit Sub
                     End If
                 End If
@@ -212,14 +216,14 @@ Partial Public Class Form2
             End If
 
             dep = Val(D) '新等深水深
-            x_contour(contourline, dki) = xc
-            y_contour(contourline, dki) = yc
-            z_contour(contourline, dki) = dep
+            x_contour(contourline_append, dki) = xc
+            y_contour(contourline_append, dki) = yc
+            z_contour(contourline_append, dki) = dep
 
             PrintLine(2, xc & "," & yc & "," & D & "," & dki)
             CooriX.Text = Format(xc, "###0")
             CooriY.Text = Format(yc, "###0")
-            contour_dki(contourline) = dki
+            contour_dki(contourline_append) = dki
             tb_number.Text = dki
             Call DataSave()
         End If
@@ -409,6 +413,7 @@ Partial Public Class Form2
         str = layoutline
         fname6 = Mapname & "_" & str & ".layout"
         ' Output mode empties any existing file of this name.
+        FileClose(2)
         FileOpen(2, fname6, OpenMode.Output)
         Harbornew.Enabled = True
         Any.Enabled = False '等深線新增
@@ -440,21 +445,24 @@ Partial Public Class Form2
 
         ' The file number comes from the user, not from layoutline, so existing numbers can be
         ' reused.
+retry1:
         D = InputBox("輸入欲追加離岸堤等檔編號", "選定欲追加離岸堤等配置，從資料夾或海圖覓得欲追加離岸堤等檔layout編號(最終編號+1)：", "")  '要追加的layout檔號
 
+        ' An empty answer offers to quit; No asks for the number again.
         If (D = "" Or Len(Trim(D)) = 0) Then
             If MsgBox("未輸入資料，是否結束？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "結束詢問") = MsgBoxResult.Yes Then
                 Exit Sub
             End If
+            GoTo retry1
         End If
 
-        ' Empty input followed by No gives Val("") = 0, so the file becomes Mapname_0.layout.
         layoutline_append = Val(D)  '存檔時改變檔名用
 
         layoutline += 1
         str = layoutline_append
         fname6 = Mapname & "_" & str & ".layout"
         ' Output mode replaces any file already holding this number.
+        FileClose(2)
         FileOpen(2, fname6, OpenMode.Output)  '新增離岸堤等群組資料
         dki = 0
         Harborappend.Visible = False
@@ -478,12 +486,14 @@ Partial Public Class Form2
             g.DrawLine(pen, 0, yi, crtx, yi)
         Next iy  '選定部份橫軸線
 
+retry1:
         str = InputBox("輸入欲修改港池配置檔編號", "選定修改港池配置，從資料夾或海圖覓得欲修改港池配置檔layout編號：", "")   '要修改的layout檔號
 
         If (str = "" Or Len(Trim(str)) = 0) Then
             If MsgBox("未輸入資料，是否結束？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "結束詢問") = MsgBoxResult.Yes Then
                 Exit Sub
             End If
+            GoTo retry1
         End If
 
         layoutline_renew = Val(str)  '存檔時改變檔名用
@@ -491,6 +501,7 @@ Partial Public Class Form2
         fname6 = Mapname & "_" & str & ".layout"
         ' Opening in Output mode empties the chosen layout file at once. The whole line must then
         ' be clicked again, or its old points are lost.
+        FileClose(2)
         FileOpen(2, fname6, OpenMode.Output)  '修改離岸堤等群組資料
         dki = 0
         MessageBox.Show("在滑鼠區任意位置按滑鼠右鍵，啓動滑鼠鍵入功能")

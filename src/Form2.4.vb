@@ -23,15 +23,17 @@ Partial Public Class Form2
         ' at the prompt below leaves it raised.
         contourline += 1
         tb_contourline.Text = contourline
+retry1:
         D = InputBox("輸入等深線值水深：", "等深線值輸入", "")
         If D = "" Or Len(Trim(D)) = 0 Then
             If MsgBox("未輸入資料，是否結束？", vbYesNo + vbQuestion, "結束詢問") = vbYes Then Exit Sub
+            GoTo retry1
         End If
         str = contourline
         fname8 = Mapname + "_" + str + ".contour"
         ' File number 2 is opened for output, which empties any existing file with that name. It
-        ' is still open when this method returns, and another FileOpen(2, ...) fails until it is
-        ' closed.
+        ' stays open for the clicks; a line still being drawn is closed first, as 單項確定 does.
+        FileClose(2)
         FileOpen(2, fname8, OpenMode.Output)
         Harbornew.Enabled = False
         Any.Enabled = False
@@ -58,22 +60,27 @@ Partial Public Class Form2
         Next iy
         str = "選定:欲追加等深線"
         MessageBox.Show(str)
+retry1:
         str = InputBox("從資料夾或海圖覓得最終等深線檔contour編號(最終編號 + 1)：", "輸入追加等深線檔編號", "")
         If str = "" Or Len(Trim(str)) = 0 Then
             If MsgBox("未輸入資料，是否結束？", vbYesNo + vbQuestion, "結束詢問") = vbYes Then Exit Sub
+            GoTo retry1
         End If
         ' Val returns 0 for text that does not start with a number.
         contourline_append = Val(str)
         contourline += 1
         tb_contourline.Text = contourline
+retry2:
         D = InputBox("輸入等深線值水深：", "等深線值輸入", "")
         If D = "" Or Len(Trim(D)) = 0 Then
             If MsgBox("未輸入資料，是否結束？", vbYesNo + vbQuestion, "結束詢問") = vbYes Then Exit Sub
+            GoTo retry2
         End If
         str = contourline_append
         ' The file name uses the number typed in, not contourline, so the counter and the file
         ' number can differ.
         fname6 = Mapname + "_" + str + ".contour"
+        FileClose(2)
         FileOpen(2, fname6, OpenMode.Output)
         dki = 0
         Contour_append.Visible = False
@@ -97,19 +104,24 @@ Partial Public Class Form2
         Next iy
         str = "選定:重新建立第n條等深線"
         MessageBox.Show(str)
+retry1:
         str = InputBox("從資料夾或海圖覓得欲重新建立等深線檔contour編號：", "輸入欲修正等深線檔編號", "")
         If str = "" Or Len(Trim(str)) = 0 Then
             If MsgBox("未輸入資料，是否結束？", vbYesNo + vbQuestion, "結束詢問") = vbYes Then Exit Sub
+            GoTo retry1
         End If
         contourline_renew = Val(str)
+retry2:
         D = InputBox("輸入等深線值水深：", "等深線值輸入", "")
         If D = "" Or Len(Trim(D)) = 0 Then
             If MsgBox("未輸入資料，是否結束？", vbYesNo + vbQuestion, "結束詢問") = vbYes Then Exit Sub
+            GoTo retry2
         End If
         str = contourline_renew
         fname6 = Mapname + "_" + str + ".contour"
         ' Output mode overwrites contour file n, so the earlier points of that line are gone once
         ' this runs.
+        FileClose(2)
         FileOpen(2, fname6, OpenMode.Output)
         dki = 0
         MessageBox.Show("在滑鼠區任意位置按滑鼠右鍵，啓動滑鼠鍵入功能")
@@ -148,7 +160,7 @@ retry1:
         Dim m As Integer
         Dim x, y As Integer
         Dim x_2, y_2 As Integer
-        Dim z, z_2 As Integer
+        Dim z, z_2 As Double
 
         Dim lay As Integer
         lay = Val(str)
@@ -286,7 +298,7 @@ retry1:
         Dim m As Integer
         Dim x, y As Integer
         Dim x_2, y_2 As Integer
-        Dim z, z_2 As Integer
+        Dim z, z_2 As Double
 
         Dim lay As Integer
         lay = Val(str)

@@ -385,6 +385,7 @@ Partial Public Class Form2
     Private Sub PlotContour()
 
         FileName = Fname.Text
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
         PictureBox1.Image = Image.FromFile(FileName)
 
         Mapname = Map.Text

@@ -5,6 +5,7 @@ Partial Public Class Form2
     Private Sub Plot_Click(sender As Object, e As EventArgs) Handles Plot.Click
 
         FileName = Fname.Text
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
         PictureBox1.Image = Image.FromFile(FileName)
 
         Mapname = Map.Text

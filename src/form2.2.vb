@@ -70,7 +70,7 @@ Partial Public Class Form2
                     xx = x1 * CTheta - y1 * STheta
                     yy = x1 * STheta + y1 * CTheta
                     Xe = -xx * SinTheta + yy * CosTheta
-                    Ye = -xx * CosTheta * SinPhi - yy * SinTheta * CosPhi + z1 * SinPhi
+                    Ye = -xx * CosTheta * CosPhi - yy * SinTheta * CosPhi + z1 * SinPhi
                     Ze = -xx * CosTheta * SinPhi - yy * SinTheta * SinPhi - z1 * CosPhi + Le
                     ' Ze must stay non-zero and positive, or the point divides by zero or flips
                     ' through the eye. Sy is negated because screen y grows downward, and with Sx0
@@ -104,6 +104,7 @@ Partial Public Class Form2
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         ' read map file and DEM excel, cut excel data to dem data
         FileName = Fname.Text
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
         PictureBox1.Image = Image.FromFile(FileName)
         Mapname = Map.Text
         Dirname = Folder.Text

@@ -30,11 +30,13 @@ Public Class SeaMapTests
     Public Sub QuayButtonsWorkOnTheirOwn()
         Dim f = NewChart()
         HarbourLine(f)
+        ' Depths with fractions are interpolated as they stand.
+        IO.File.WriteAllLines(Map & "_1.layout", {"300,0,-5.5,1", "280,150,-8.5,2", "300,300,-5,3"})
         Press(f, "tb_quayNode", "OK", "1", "0", "1", "OK")
-        Assert.That(Lines("_1.quaynode"), [Is].EqualTo({"300,0,-5,1", "280,150,-8,2", "290,225,-6.5,3", "300,300,-5,4"}))
+        Assert.That(Lines("_1.quaynode"), [Is].EqualTo({"300,0,-5.5,1", "280,150,-8.5,2", "290,225,-6.75,3", "300,300,-5,4"}))
         Assert.That(Lines(".chart"), Has.Member("4,quaynode_dki(1)"))
         Press(f, "tb_quayDepth", "OK", "1", "1", "0", "OK")
-        Assert.That(Lines("_0.contour"), [Is].EqualTo({"300,0,5,1", "290,75,6.5,2", "280,150,8,3", "300,300,5,4"}))
+        Assert.That(Lines("_0.contour"), [Is].EqualTo({"300,0,5.5,1", "290,75,7,2", "280,150,8.5,3", "300,300,5,4"}))
     End Sub
 
     <Test>
@@ -55,16 +57,19 @@ Public Class SeaMapTests
         Assert.That(Lines("_1.contour"), [Is].EqualTo({"60,5,10,1", "60,100,10,2", "60,200,10,3", "60,295,10,4"}))
         Assert.That(Lines("_2.contour")(0), [Is].EqualTo("210,5,6,1"))
         Assert.That(Lines(".chart"), Has.Member("2,contourline").And.Member("4,contour_dki(2)"))
-        Press(f, "Contour_append", "OK", "3", "8", "OK")
+        Dim quay = Lines("_0.contour")
+        ' An empty answer that is not ended is asked again.
+        Press(f, "Contour_append", "OK", "", "No", "3", "8", "OK")
         DrawLine(f, {{120, 5}, {120, 295}})
         Press(f, "Endd")
         Assert.That(Lines("_3.contour"), [Is].EqualTo({"120,5,8,1", "120,295,8,2"}))
         Assert.That(Lines(".chart"), Has.Member("3,contourline").And.Member("2,contour_dki(3)"))
-        Press(f, "Contour_repair", "OK", "1", "11", "OK")
+        Press(f, "Contour_repair", "OK", "", "No", "1", "", "No", "11", "OK")
         DrawLine(f, {{40, 5}, {40, 295}})
         Press(f, "Endd")
         Assert.That(Lines("_1.contour"), [Is].EqualTo({"40,5,11,1", "40,295,11,2"}))
         Assert.That(Lines(".chart"), Has.Member("2,contour_dki(1)"))
+        Assert.That(Lines("_0.contour"), [Is].EqualTo(quay), "the quay depths stay")
     End Sub
 
     <Test>
@@ -133,5 +138,31 @@ Public Class SeaMapTests
         Assert.That(IO.File.Exists(Map & "_1.contour"), [Is].False)
         Press(f, "Harborappend", "", "Yes")
         Assert.That(IO.Directory.GetFiles("h", "*.layout"), [Is].Empty)
+    End Sub
+
+    <Test>
+    Public Sub APointEndedAtAnEmptyDepthIsDroppedFromTheLine()
+        Dim f = NewChart()
+        Press(f, "Harbornew", "OK")
+        ClickPicture(f, 10, 10, MouseButtons.Right, {"OK"})
+        ClickPicture(f, 300, 0)
+        ClickPicture(f, 300, 0, , {"Yes", "5"})
+        ClickPicture(f, 280, 150, , {"Yes", "", "Yes"})
+        ClickPicture(f, 300, 300, , {"Yes", "5"})
+        Press(f, "Endd", "0")
+        Assert.That(Lines("_1.layout"), [Is].EqualTo({"300,0,-5,1", "300,300,-5,2"}))
+        Assert.That(Lines(".chart"), Has.Member("2,layout_dki(1)"))
+    End Sub
+
+    <Test>
+    Public Sub ANewContourBeforeTheLastIsEndedKeepsTheLastOne()
+        Dim f = NewChart()
+        Press(f, "Contour_new", "", "No", "10", "OK")
+        DrawLine(f, {{60, 5}, {60, 295}})
+        Press(f, "Contour_new", "6", "OK")
+        DrawLine(f, {{210, 5}, {210, 295}})
+        Press(f, "Endd")
+        Assert.That(Lines("_1.contour"), [Is].EqualTo({"60,5,10,1", "60,295,10,2"}))
+        Assert.That(Lines("_2.contour"), [Is].EqualTo({"210,5,6,1", "210,295,6,2"}))
     End Sub
 End Class

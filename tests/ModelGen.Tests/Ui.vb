@@ -77,7 +77,10 @@ Public Module Ui
                 boxes(0).Text = reply
                 CType(f.AcceptButton, Button).PerformClick()
             Else
-                buttons.First(Function(b) b.Text.Replace("&", "") = reply).PerformClick()
+                ' A reply that names no button of this box is counted and the first button pressed.
+                Dim button = buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "") = reply)
+                If button Is Nothing Then unexpected.Add(f.Text & ": no button " & reply) : button = buttons.First()
+                button.PerformClick()
             End If
             Exit For
         Next
