@@ -13,6 +13,7 @@ Partial Public Class Form3
     Private Sub Eenter_Click(sender As Object, e As EventArgs) Handles Eenter.Click
         Dim imageFile As String = Fname.Text
         ' Image.FromFile keeps the file locked while the image is in use.
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
         PictureBox1.Image = Image.FromFile(imageFile)
         Mapname = Map.Text
         Dirname = Folder.Text

@@ -387,14 +387,11 @@ Partial Public Class Form3
             fname2 = Mapname & ".outerBound_left"
         End If
 
-        ' Each line is x,y,z,node. x and y pass through Integer ppx and ppy, so they are written
-        ' rounded, while z keeps its fraction.
+        ' Each line is x,y,z,node, each with its fraction.
         FileOpen(2, fname2, OpenMode.Output)
         For i = 1 To outerboundN
-            ppx = x_outBound(i)
-            ppy = y_outBound(i)
             ppz = z_outBound(i)
-            PrintLine(2, ppx & "," & ppy & "," & ppz & "," & i)
+            PrintLine(2, x_outBound(i) & "," & y_outBound(i) & "," & ppz & "," & i)
         Next i
         FileClose(2)
 
@@ -518,9 +515,9 @@ Partial Public Class Form3
         End If
 
         ' The total combines outer and inner node counts.
-        boundtotalN = outerboundN + innerboundtotalN
+        boundtotalN = outerboundN + innboundtotalN
         tb_outboundN.Text = outerboundN
-        tb_innboundtotalN.Text = innerboundtotalN
+        tb_innboundtotalN.Text = innboundtotalN
 
         tb_command1.Text = "完成外內邊界節點"
 

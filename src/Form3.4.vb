@@ -329,7 +329,7 @@ L1:
                         For kp As Integer = 1 To Nx
                             xtmp = x(kp)
                             ytmp = z(kp)
-                            tmp2 = Math.Sqrt((xtmp - ppx) * (xtmp - ppx) + (ztmp - ppy) * (ztmp - ppz))
+                            tmp2 = Math.Sqrt((xtmp - ppx) * (xtmp - ppx) + (ytmp - ppz) * (ytmp - ppz))
                             If tmp2 < indexXY * cutoff Then
                                 check = 0
                                 GoTo L5
@@ -382,7 +382,7 @@ L2:
                         For kp As Integer = 1 To Nx
                             xtmp = x(kp)
                             ytmp = z(kp)
-                            tmp2 = Math.Sqrt((xtmp - ppx) * (xtmp - ppx) + (ztmp - ppy) * (ztmp - ppz))
+                            tmp2 = Math.Sqrt((xtmp - ppx) * (xtmp - ppx) + (ytmp - ppz) * (ytmp - ppz))
                             If tmp2 < indexXY * cutoff Then
                                 check = 0
                                 GoTo L6
@@ -443,6 +443,9 @@ L3:
         If plusPoint <> 0 Then
             If Boundary = 1 Then fname2 = Mapname & ".innerPoint_surface"
             If Boundary = 2 Then fname2 = Mapname & ".innerPoint_bed"
+            If Boundary = 3 Then fname2 = Mapname & ".innerPoint_board"
+            If Boundary = 4 Then fname2 = Mapname & ".innerPoint_right"
+            If Boundary = 5 Then fname2 = Mapname & ".innerPoint_left"
             FileOpen(2, fname2, OpenMode.Input)
             str = LineInput(2)
             substr = Split(str, ",")
@@ -464,6 +467,9 @@ L3:
             FileClose(2)
             If Boundary = 1 Then fname3 = Mapname & ".innerPoint_No_surface"
             If Boundary = 2 Then fname3 = Mapname & ".innerPoint_No_bed"
+            If Boundary = 3 Then fname3 = Mapname & ".innerPoint_No_board"
+            If Boundary = 4 Then fname3 = Mapname & ".innerPoint_No_right"
+            If Boundary = 5 Then fname3 = Mapname & ".innerPoint_No_left"
             FileOpen(3, fname3, OpenMode.Input)
             str = LineInput(3)
             substr = Split(str, ",")

@@ -152,12 +152,10 @@ Partial Public Class Form3
         End If
 
         For i = 1 To outerboundN
-            ppx = x(i)
-            ppy = y(i)
             ' Depths are rounded to two decimals in this combined file only. The separate per-part
             ' files write z at full precision.
             ppz = Format(z(i), "0.##")
-            PrintLine(2, ppx & "," & ppy & "," & ppz & "," & i & ",outerbound")
+            PrintLine(2, x(i) & "," & y(i) & "," & ppz & "," & i & ",outerbound")
         Next
 
         ' Each inner boundary line carries both the boundary index and the node index within it.
@@ -193,10 +191,8 @@ Partial Public Class Form3
         If Boundary = 5 Then fname2 = Mapname & ".outerBound_left"
         FileOpen(2, fname2, OpenMode.Output)
         For i = 1 To outerboundN
-            ppx = x(i)
-            ppy = y(i)
             ppz = z(i)
-            PrintLine(2, ppx & "," & ppy & "," & ppz & "," & i)
+            PrintLine(2, x(i) & "," & y(i) & "," & ppz & "," & i)
         Next
         FileClose(2)
 
@@ -246,10 +242,8 @@ Partial Public Class Form3
             If Boundary = 5 Then fname2 = Mapname & ".innerNode_left"
             FileOpen(2, fname2, OpenMode.Output)
             For i = 1 To innerNodeN
-                ppx = x_innNode(i)
-                ppy = y_innNode(i)
                 ppz = z_innNode(i)
-                PrintLine(2, ppx & "," & ppy & "," & ppz & "," & i)
+                PrintLine(2, x_innNode(i) & "," & y_innNode(i) & "," & ppz & "," & i)
             Next
             FileClose(2)
 
@@ -271,6 +265,9 @@ Partial Public Class Form3
         If pointN <> 0 Then
             If Boundary = 1 Then fname2 = Mapname & ".innerPoint_surface"
             If Boundary = 2 Then fname2 = Mapname & ".innerPoint_bed"
+            If Boundary = 3 Then fname2 = Mapname & ".innerPoint_board"
+            If Boundary = 4 Then fname2 = Mapname & ".innerPoint_right"
+            If Boundary = 5 Then fname2 = Mapname & ".innerPoint_left"
             FileOpen(2, fname2, OpenMode.Output)
             PrintLine(2, pointN & ",pointN")
             For i = 1 To pointN
@@ -280,6 +277,9 @@ Partial Public Class Form3
 
             If Boundary = 1 Then fname3 = Mapname & ".innerPoint_No_surface"
             If Boundary = 2 Then fname3 = Mapname & ".innerPoint_No_bed"
+            If Boundary = 3 Then fname3 = Mapname & ".innerPoint_No_board"
+            If Boundary = 4 Then fname3 = Mapname & ".innerPoint_No_right"
+            If Boundary = 5 Then fname3 = Mapname & ".innerPoint_No_left"
             FileOpen(3, fname3, OpenMode.Output)
             PrintLine(3, pointN & ",pointN")
             For i = 1 To pointN

@@ -254,6 +254,9 @@ Partial Public Class Form3
         If pointN <> 0 Then
             If Boundary = 1 Then fname2 = Mapname + ".innerPoint_surface"
             If Boundary = 2 Then fname2 = Mapname + ".innerPoint_bed"
+            If Boundary = 3 Then fname2 = Mapname + ".innerPoint_board"
+            If Boundary = 4 Then fname2 = Mapname + ".innerPoint_right"
+            If Boundary = 5 Then fname2 = Mapname + ".innerPoint_left"
             FileOpen(2, fname2, OpenMode.Input)
             ' Control-point files begin with their own count, which replaces pointN. The header's
             ' pointN only decides whether these files are opened.
@@ -270,6 +273,9 @@ Partial Public Class Form3
             FileClose(2)
             If Boundary = 1 Then fname3 = Mapname + ".innerPoint_No_surface"
             If Boundary = 2 Then fname3 = Mapname + ".innerPoint_No_bed"
+            If Boundary = 3 Then fname3 = Mapname + ".innerPoint_No_board"
+            If Boundary = 4 Then fname3 = Mapname + ".innerPoint_No_right"
+            If Boundary = 5 Then fname3 = Mapname + ".innerPoint_No_left"
             FileOpen(3, fname3, OpenMode.Input)
             str = LineInput(3)
             substr = Split(str, ",")
@@ -287,9 +293,9 @@ Partial Public Class Form3
         '~~~節點資料讀取
         Call NodeGenData()
         '~~節點繪製
-        boundtotalN = outerboundN + innerboundtotalN
+        boundtotalN = outerboundN + innboundtotalN
         tb_outboundN.Text = outerboundN
-        tb_innboundtotalN.Text = innerboundtotalN
+        tb_innboundtotalN.Text = innboundtotalN
         tb_point.Text = pointN
         tb_innerNodeN.Text = innerNodeN
         ' On an empty answer the user may end here. Answering No continues with Val("") = 0, which

@@ -33,10 +33,12 @@ Partial Public Class Form3
 
         'Draw the depth value at the POSITION (xc, yc) and also a dot.
         brush.Color = Drawing.Color.Red
+        If myfont IsNot Nothing Then myfont.Dispose()
         myfont = New Font("Century", 10, FontStyle.Italic)
         g.DrawString(depth_xy, myfont, brush, xc, yc)
         g.FillEllipse(brush, xc, yc, dot, dot)
 
+        If myfont IsNot Nothing Then myfont.Dispose()
         myfont = New Font("Century", 10, FontStyle.Italic)
         brush.Color = Drawing.Color.Blue
         tb_x.Text = Format(xc, "###0")

@@ -61,6 +61,8 @@ Public Class NodeTests
         Dim inner = Points(".innerNode_board")
         Assert.That(inner.Select(Function(p) p(2)), [Is].EqualTo({-4, -4, -4, -8, -8, -8}))
         Assert.That(inner.Select(Function(p) p(1)), [Is].EqualTo({75, 150, 225, 75, 150, 225}))
+        ' Numbered after its own 14 ring nodes, with no breakwater nodes of the faces before.
+        Assert.That(Lines(".totalNode_board"), Has.Member("15,innerNodeNo(1)"))
     End Sub
 
     <Test>
@@ -83,6 +85,7 @@ Public Class NodeTests
             f = Step2(face)
             Dim head = Lines(".totalNode_" & {"board", "right", "left"}(face - 3))
             Assert.That({head(0), head(2)}, [Is].EqualTo({"0,NIN", "0,innboundtotalN"}), face.ToString())
+            Assert.That(Box(f, "tb_innboundtotalN"), [Is].EqualTo("0"), face.ToString())
             Press(f, "Node_plot", "1")
             Assert.That(Box(f, "tb_innerNodeN") & ",innerNodeN", [Is].EqualTo(head(3)), face.ToString())
         Next
@@ -95,7 +98,8 @@ Public Class NodeClickTests
     <Test>
     Public Sub InnpointClicksAddNodesThatNodeSaveKeeps()
         Step1()
-        For Each face In {1, 2}
+        For Each face In {1, 2, 4}
+            Dim name = {"surface", "bed", "", "right"}(face - 1)
             Dim f = Step2(face)
             Press(f, "Innpoint", "OK", "0", "0")
             ClickPicture(f, 10, 10, MouseButtons.Right)
@@ -103,10 +107,10 @@ Public Class NodeClickTests
             ClickPicture(f, 100, 130)
             Assert.That(Box(f, "tb_point"), [Is].EqualTo("1"))
             Press(f, "NodeSave")
-            Dim saved = Lines(If(face = 1, ".innerPoint_surface", ".innerPoint_bed"))
+            Dim saved = Lines(".innerPoint_" & name)
             Assert.That(saved(0), [Is].EqualTo("1,pointN"))
-            Assert.That(saved(1), [Does].StartWith("100,130," & If(face = 1, "0,", "-1")))
-            Assert.That(Lines(If(face = 1, ".totalNode_surface", ".totalNode_bed")), Has.Member("1,pointN"))
+            Assert.That(saved(1), [Does].StartWith("100,130," & {"0,", "-1", "", ""}(face - 1)))
+            Assert.That(Lines(".totalNode_" & name), Has.Member("1,pointN"))
         Next
     End Sub
 
@@ -139,6 +143,16 @@ Public Class NodeClickTests
         Step2(2)
         Dim bed = Lines(".outerBound_bed").Select(Function(l) l.Split(","c)).Where(Function(p) p(1) = "300")
         Assert.That(bed.Select(Function(p) Val(p(2))), Has.Some.LessThan(0).And.All.InRange(-12, 0))
+    End Sub
+
+    <Test>
+    Public Sub NodesAreSavedWithTheirFractions()
+        Step1()
+        Step2(1, "8")
+        ' 8 nodes up the offshore edge lie 300 / 7 px apart.
+        For Each suffix In {".outerBound_surface", ".totalNode_surface"}
+            Assert.That(Lines(suffix), Has.Some.StartWith("0,257.142857"), suffix)
+        Next
     End Sub
 
     <Test>
