@@ -24,7 +24,9 @@ Partial Public Class Form3
         contour_dki = New Integer(MaxcounterN) {}
         quaynode_dki = New Integer(maxlayoutline) {}
         TerrianGenData()
-        ' Only the values 1 to 5 set a prompt. Any other value leaves tb_command1 unchanged.
+        ' Only the values 1 to 5 set a prompt. Any other value leaves tb_command1 unchanged, and
+        ' empty or non-numeric text ends here, as Integer.Parse would throw.
+        If Not Integer.TryParse(tb_Boundary.Text, Nothing) Then tb_command1.Text = "未輸入資料" : Exit Sub
         Boundary = Integer.Parse(tb_Boundary.Text)
         If Boundary = 1 Then
             tb_command1.Text = "選定自由水面"

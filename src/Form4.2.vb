@@ -15,12 +15,14 @@ Partial Public Class Form4
 
         ff = Fname.Text
         ' Image.FromFile keeps the file locked until the image is disposed.
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
         PictureBox1.Image = Image.FromFile(ff)
 
         Mapname = Map.Text
         Dirname = Folder.Text
-        ' Integer.Parse throws on empty or non-numeric text after the image has already been
-        ' loaded. Values outside 1 to 5 leave tb_command1 unchanged.
+        ' Empty or non-numeric text ends here, as Integer.Parse would throw. Values outside 1 to 5
+        ' leave tb_command1 unchanged.
+        If Not Integer.TryParse(tb_Boundary.Text, Nothing) Then tb_command1.Text = "未輸入資料" : Exit Sub
         Boundary = Integer.Parse(tb_Boundary.Text)
         If Boundary = 1 Then
             tb_command1.Text = "選定自由水面"

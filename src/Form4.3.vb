@@ -351,7 +351,7 @@ Partial Public Class Form4
         '''10000*********************************************
         Do
             If mstk = 0 Then
-                tb_command1.Text = "發生錯誤中止執行Search" : Me.Close()
+                tb_command1.Text = "發生錯誤中止執行Search" : Me.Close() : Exit Sub
             End If
 
             ' Taking stack(1) and shifting the rest down makes this a first-in first-out queue, so
@@ -406,7 +406,7 @@ Partial Public Class Form4
             End If
         Next j
         If min = NT21 + 1 Then
-            tb_command1.Text = "發生錯誤中止執行Search" : Me.Close()
+            tb_command1.Text = "發生錯誤中止執行Search" : Me.Close() : Exit Sub
         End If
         jelm = kelm : GoTo 100
 1:      Return
@@ -505,7 +505,7 @@ Partial Public Class Form4
             For i = 1 To ntb
                 ielm = kv(nta + i)
                 For j = 1 To 3
-                    VV(ielm, j) = enb(i, j)
+                    VV(ielm, j) = ienb(i, j)
                     If jeeb(i, j) <> 0 Then
                         AD(ielm, j) = kv(nta + jeeb(i, j))
                     End If

@@ -146,26 +146,30 @@ Partial Public Class Form4
         If Boundary = 4 Then fname4 = Mapname + ".TriDATA_right"
         If Boundary = 5 Then fname4 = Mapname + ".TriDATA_left"
         FileOpen(4, fname4, OpenMode.Input)
+        Try
 
-        str = LineInput(4) : substr = Split(str, ",") : NODE = Val(substr(0))    'TRIANGLE NODE 
-        str = LineInput(4) : substr = Split(str, ",") : NELM = Val(substr(0))
-        str = LineInput(4) : substr = Split(str, ",") : nin = Val(substr(0))
-        str = LineInput(4) : substr = Split(str, ",") : outerboundN = Val(substr(0))    'terradata
-        str = LineInput(4) : substr = Split(str, ",") : innboundtotalN = Val(substr(0))
-        str = LineInput(4) : substr = Split(str, ",") : innerNodeN = Val(substr(0))
-        str = LineInput(4) : substr = Split(str, ",") : pointN = Val(substr(0))
-        str = LineInput(4) : substr = Split(str, ",") : totalN = Val(substr(0))
-        str = LineInput(4) : substr = Split(str, ",") : layoutline = Val(substr(0))
-        '這邊跟著PLOT_GRID()一起看
-        For i = 1 To layoutline : str = LineInput(4) : substr = Split(str, ",") : quaynode_dki(i) = Val(substr(0)) : Next
-        For i = 1 To NELM : str = LineInput(4) : substr = Split(str, ",") : VV(i, 1) = substr(0) : VV(i, 2) = substr(1) : VV(i, 3) = substr(2) : Next
-        For i = 1 To NELM : str = LineInput(4) : substr = Split(str, ",") : AD(i, 1) = substr(0) : AD(i, 2) = substr(1) : AD(i, 3) = substr(2) : Next
-        For i = 1 To NELM : str = LineInput(4) : substr = Split(str, ",") : areaNo(i) = Val(substr(0)) : Next
-        ' CInt rounds x, y and z to whole numbers on reload.
-        For i = 1 To NODE : str = LineInput(4) : substr = Split(str, ",") : x(i) = CInt(substr(0)) : y(i) = CInt(substr(1)) : z(i) = CInt(substr(2)) : fix(i) = substr(3) : Next
-        For i = 1 To NODE : str = LineInput(4) : substr = Split(str, ",") : jnb(i) = substr(0) : Next
-        For i = 1 To NODE : For j = 1 To jnb(i) : str = LineInput(4) : substr = Split(str, ",") : nei(i, j) = substr(0) : Next : Next
-        FileClose(4)
+            str = LineInput(4) : substr = Split(str, ",") : NODE = Val(substr(0))    'TRIANGLE NODE 
+            str = LineInput(4) : substr = Split(str, ",") : NELM = Val(substr(0))
+            str = LineInput(4) : substr = Split(str, ",") : nin = Val(substr(0))
+            str = LineInput(4) : substr = Split(str, ",") : outerboundN = Val(substr(0))    'terradata
+            str = LineInput(4) : substr = Split(str, ",") : innboundtotalN = Val(substr(0))
+            str = LineInput(4) : substr = Split(str, ",") : innerNodeN = Val(substr(0))
+            str = LineInput(4) : substr = Split(str, ",") : pointN = Val(substr(0))
+            str = LineInput(4) : substr = Split(str, ",") : totalN = Val(substr(0))
+            str = LineInput(4) : substr = Split(str, ",") : layoutline = Val(substr(0))
+            '這邊跟著PLOT_GRID()一起看
+            For i = 1 To layoutline : str = LineInput(4) : substr = Split(str, ",") : quaynode_dki(i) = Val(substr(0)) : Next
+            For i = 1 To NELM : str = LineInput(4) : substr = Split(str, ",") : VV(i, 1) = substr(0) : VV(i, 2) = substr(1) : VV(i, 3) = substr(2) : Next
+            For i = 1 To NELM : str = LineInput(4) : substr = Split(str, ",") : AD(i, 1) = substr(0) : AD(i, 2) = substr(1) : AD(i, 3) = substr(2) : Next
+            For i = 1 To NELM : str = LineInput(4) : substr = Split(str, ",") : areaNo(i) = Val(substr(0)) : Next
+            ' CInt rounds x, y and z to whole numbers on reload.
+            For i = 1 To NODE : str = LineInput(4) : substr = Split(str, ",") : x(i) = CInt(substr(0)) : y(i) = CInt(substr(1)) : z(i) = CInt(substr(2)) : fix(i) = substr(3) : Next
+            For i = 1 To NODE : str = LineInput(4) : substr = Split(str, ",") : jnb(i) = substr(0) : Next
+            For i = 1 To NODE : For j = 1 To jnb(i) : str = LineInput(4) : substr = Split(str, ",") : nei(i, j) = substr(0) : Next : Next
+        Finally
+            ' A short or malformed file still frees file number 4.
+            FileClose(4)
+        End Try
     End Sub
 
     Private Function Locate(xq As Double, yq As Double) As Integer

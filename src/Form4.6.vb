@@ -256,8 +256,7 @@ Partial Public Class Form4
         If nin <> 0 Then
             For i = 1 To nin
                 str = CStr(i)
-                ' Inner boundary, inner node and point file names are only set here for Boundary 1
-                ' and 2.
+                ' Only the surface and the bed have inner boundaries: faces 3 to 5 save NIN 0.
                 If Boundary = 1 Then
                     fname2 = Mapname & "_" & str & ".innerBound_surface"
                 End If
@@ -309,6 +308,9 @@ Partial Public Class Form4
             If Boundary = 2 Then
                 fname2 = Mapname & ".innerNode_bed"
             End If
+            If Boundary = 3 Then fname2 = Mapname & ".innerNode_board"
+            If Boundary = 4 Then fname2 = Mapname & ".innerNode_right"
+            If Boundary = 5 Then fname2 = Mapname & ".innerNode_left"
 
             FileOpen(2, fname2, OpenMode.Input)
 
@@ -328,6 +330,9 @@ Partial Public Class Form4
             If Boundary = 2 Then
                 fname2 = Mapname & ".innerNode_No_bed"
             End If
+            If Boundary = 3 Then fname2 = Mapname & ".innerNode_No_board"
+            If Boundary = 4 Then fname2 = Mapname & ".innerNode_No_right"
+            If Boundary = 5 Then fname2 = Mapname & ".innerNode_No_left"
 
             FileOpen(2, fname2, OpenMode.Input)
 
@@ -353,6 +358,9 @@ Partial Public Class Form4
             If Boundary = 2 Then
                 fname2 = Mapname & ".innerPoint_bed"
             End If
+            If Boundary = 3 Then fname2 = Mapname & ".innerPoint_board"
+            If Boundary = 4 Then fname2 = Mapname & ".innerPoint_right"
+            If Boundary = 5 Then fname2 = Mapname & ".innerPoint_left"
 
             FileOpen(2, fname2, OpenMode.Input)
             str = LineInput(2)
@@ -378,6 +386,9 @@ Partial Public Class Form4
             If Boundary = 2 Then
                 fname3 = Mapname & ".innerPoint_No_bed"
             End If
+            If Boundary = 3 Then fname3 = Mapname & ".innerPoint_No_board"
+            If Boundary = 4 Then fname3 = Mapname & ".innerPoint_No_right"
+            If Boundary = 5 Then fname3 = Mapname & ".innerPoint_No_left"
 
             FileOpen(3, fname3, OpenMode.Input)
             str = LineInput(3)

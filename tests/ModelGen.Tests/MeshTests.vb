@@ -77,6 +77,15 @@ Public Class MeshTests
         Press(tri, "Plot")
         Press(tri, "EndTriAngle")
         Assert.That(tri.Visible, [Is].False)
+        ' Opened again, Enter on the emptied face box ends there; the board face reads its own inner nodes.
+        Press(Menu, "TriAngle")
+        Press(tri, "Eenter")
+        Assert.That(Box(tri, "tb_command1"), [Is].EqualTo("未輸入資料"))
+        SetBoxes(tri, "tb_Boundary", "3")
+        Press(tri, "Eenter")
+        Assert.That({tri.y_innNode(1), tri.z_innNode(1), tri.y_innNode(6), tri.z_innNode(6)}, [Is].EqualTo({75, -4, 225, -8}))
+        SetBoxes(tri, "tb_Boundary", "2")
+        Press(tri, "Eenter")
     End Sub
 
     <Test>

@@ -127,6 +127,10 @@ Public Class NodeClickTests
         Press(f, "Plot")
         Press(f, "EndNode")
         Assert.That(f.Visible, [Is].False)
+        ' Opened again, Enter on the emptied face box ends there.
+        Press(Menu, "NodeGen")
+        Press(f, "Eenter")
+        Assert.That(Box(f, "tb_command1"), [Is].EqualTo("未輸入資料"))
     End Sub
 
     <Test>
