@@ -406,6 +406,9 @@ Partial Public Class Form6
             If Boundary = 2 Then
                 fname2 = Mapname & ".innerPoint_bed"
             End If
+            If Boundary = 3 Then fname2 = Mapname & ".innerPoint_board"
+            If Boundary = 4 Then fname2 = Mapname & ".innerPoint_right"
+            If Boundary = 5 Then fname2 = Mapname & ".innerPoint_left"
             FileOpen(2, fname2, OpenMode.Input)
 
             ' The point file's own first line replaces the header's pointN. x_point, y_point and
@@ -429,6 +432,9 @@ Partial Public Class Form6
             If Boundary = 2 Then
                 fname3 = Mapname & ".innerPoint_No_bed"
             End If
+            If Boundary = 3 Then fname3 = Mapname & ".innerPoint_No_board"
+            If Boundary = 4 Then fname3 = Mapname & ".innerPoint_No_right"
+            If Boundary = 5 Then fname3 = Mapname & ".innerPoint_No_left"
             FileOpen(3, fname3, OpenMode.Input)
 
             str = LineInput(3)

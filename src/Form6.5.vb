@@ -12,103 +12,107 @@ Partial Public Class Form6
         ' Both mesh readers use file number 4 and close it only when every section has been read,
         ' so no other file may hold number 4 while this runs.
         FileOpen(4, fname4, OpenMode.Input)
-        NodeGenData()
+        Try
+            NodeGenData()
 
-        ' The header is nine lines in a fixed order: NODE, NELM, nin, outerboundN, innboundtotalN,
-        ' innerNodeN, pointN, totalN, layoutline. Only the first comma field of each line is used,
-        ' and Val turns a non-numeric field into 0.
-        str = LineInput(4)
-        substr = Split(str, ",")
-        NODE = Val(substr(0))
-        str = LineInput(4)
-        substr = Split(str, ",")
-        NELM = Val(substr(0))
-        str = LineInput(4)
-        substr = Split(str, ",")
-        nin = Val(substr(0))
-        str = LineInput(4)
-        substr = Split(str, ",")
-        outerboundN = Val(substr(0))
-        str = LineInput(4)
-        substr = Split(str, ",")
-        innboundtotalN = Val(substr(0))
-        str = LineInput(4)
-        substr = Split(str, ",")
-        innerNodeN = Val(substr(0))
-        str = LineInput(4)
-        substr = Split(str, ",")
-        pointN = Val(substr(0))
-
-        str = LineInput(4)
-        substr = Split(str, ",")
-        totalN = Val(substr(0))
-        str = LineInput(4)
-        substr = Split(str, ",")
-        layoutline = Val(substr(0))
-
-        ' None of the target arrays is resized here, so each must already hold at least as many
-        ' 1-based slots as the counts just read.
-        For i = 1 To layoutline Step 1
+            ' The header is nine lines in a fixed order: NODE, NELM, nin, outerboundN, innboundtotalN,
+            ' innerNodeN, pointN, totalN, layoutline. Only the first comma field of each line is used,
+            ' and Val turns a non-numeric field into 0.
             str = LineInput(4)
             substr = Split(str, ",")
-            quaydepth_dki(i) = Val(substr(0))
-        Next i
-
-        For i = 1 To NELM Step 1
+            NODE = Val(substr(0))
             str = LineInput(4)
             substr = Split(str, ",")
-            ' These element and neighbour fields are converted implicitly rather than through Val,
-            ' so a non-numeric field throws instead of becoming 0.
-            VV(i, 1) = substr(0)
-            VV(i, 2) = substr(1)
-            VV(i, 3) = substr(2)
-
-        Next i
-
-        For i = 1 To NELM Step 1
+            NELM = Val(substr(0))
             str = LineInput(4)
             substr = Split(str, ",")
-            AD(i, 1) = substr(0)
-            AD(i, 2) = substr(1)
-            AD(i, 3) = substr(2)
-        Next i
-
-        For i = 1 To NELM Step 1
+            nin = Val(substr(0))
             str = LineInput(4)
             substr = Split(str, ",")
-            areaNo(i) = Val(substr(0))
-        Next i
-
-        For i = 1 To NODE Step 1
+            outerboundN = Val(substr(0))
             str = LineInput(4)
             substr = Split(str, ",")
-            ' CInt rounds coordinates to whole numbers, with halves going to the even neighbour:
-            ' "12.5" gives 12 and "13.5" gives 14. SquareData reads the same fields with Val and
-            ' keeps the fractions.
-            x(i) = CInt(substr(0))
-            y(i) = CInt(substr(1))
-            z(i) = CInt(substr(2))
-            fix(i) = substr(3)
-        Next i
-
-
-        For i = 1 To NODE Step 1
+            innboundtotalN = Val(substr(0))
             str = LineInput(4)
             substr = Split(str, ",")
-            jnb(i) = substr(0)
-        Next i
+            innerNodeN = Val(substr(0))
+            str = LineInput(4)
+            substr = Split(str, ",")
+            pointN = Val(substr(0))
 
-        For i = 1 To NODE Step 1
-            ' Node i owns the next jnb(i) lines, one neighbour per line. A count of 0 reads no
-            ' line.
-            For j = 1 To jnb(i) Step 1
+            str = LineInput(4)
+            substr = Split(str, ",")
+            totalN = Val(substr(0))
+            str = LineInput(4)
+            substr = Split(str, ",")
+            layoutline = Val(substr(0))
+
+            ' None of the target arrays is resized here, so each must already hold at least as many
+            ' 1-based slots as the counts just read.
+            For i = 1 To layoutline Step 1
                 str = LineInput(4)
                 substr = Split(str, ",")
-                nei(i, j) = substr(0)
-            Next j
-        Next i
+                quaydepth_dki(i) = Val(substr(0))
+            Next i
 
-        FileClose(4)
+            For i = 1 To NELM Step 1
+                str = LineInput(4)
+                substr = Split(str, ",")
+                ' These element and neighbour fields are converted implicitly rather than through Val,
+                ' so a non-numeric field throws instead of becoming 0.
+                VV(i, 1) = substr(0)
+                VV(i, 2) = substr(1)
+                VV(i, 3) = substr(2)
+
+            Next i
+
+            For i = 1 To NELM Step 1
+                str = LineInput(4)
+                substr = Split(str, ",")
+                AD(i, 1) = substr(0)
+                AD(i, 2) = substr(1)
+                AD(i, 3) = substr(2)
+            Next i
+
+            For i = 1 To NELM Step 1
+                str = LineInput(4)
+                substr = Split(str, ",")
+                areaNo(i) = Val(substr(0))
+            Next i
+
+            For i = 1 To NODE Step 1
+                str = LineInput(4)
+                substr = Split(str, ",")
+                ' CInt rounds coordinates to whole numbers, with halves going to the even neighbour:
+                ' "12.5" gives 12 and "13.5" gives 14. SquareData reads the same fields with Val and
+                ' keeps the fractions.
+                x(i) = CInt(substr(0))
+                y(i) = CInt(substr(1))
+                z(i) = CInt(substr(2))
+                fix(i) = substr(3)
+            Next i
+
+
+            For i = 1 To NODE Step 1
+                str = LineInput(4)
+                substr = Split(str, ",")
+                jnb(i) = substr(0)
+            Next i
+
+            For i = 1 To NODE Step 1
+                ' Node i owns the next jnb(i) lines, one neighbour per line. A count of 0 reads no
+                ' line.
+                For j = 1 To jnb(i) Step 1
+                    str = LineInput(4)
+                    substr = Split(str, ",")
+                    nei(i, j) = substr(0)
+                Next j
+            Next i
+
+        Finally
+            ' A short or malformed file still frees file number 4.
+            FileClose(4)
+        End Try
     End Sub
 
     Private Sub SquareData()
@@ -119,69 +123,73 @@ Partial Public Class Form6
             fname4 = Mapname + ".SquareData_bed"
         End If
         FileOpen(4, fname4, OpenMode.Input)
-        str = LineInput(4)
-        substr = Split(str, ",")
-        NODE = Val(substr(0))
-        str = LineInput(4)
-        substr = Split(str, ",")
-        NELM = Val(substr(0))
-
-        str = LineInput(4)
-        substr = Split(str, ",")
-        nin = Val(substr(0))
-
-        str = LineInput(4)
-        substr = Split(str, ",")
-        outerboundN = Val(substr(0))
-
-        str = LineInput(4)
-        substr = Split(str, ",")
-        innboundtotalN = Val(substr(0))
-
-        str = LineInput(4)
-        substr = Split(str, ",")
-        innerNodeN = Val(substr(0))
-
-        str = LineInput(4)
-        substr = Split(str, ",")
-        pointN = Val(substr(0))
-
-        str = LineInput(4)
-        substr = Split(str, ",")
-        totalN = Val(substr(0))
-
-        For i = 1 To NELM Step 1
+        Try
             str = LineInput(4)
             substr = Split(str, ",")
-            VVSQ(i, 1) = Val(substr(0))
-            VVSQ(i, 2) = Val(substr(1))
-            VVSQ(i, 3) = Val(substr(2))
-            VVSQ(i, 4) = Val(substr(3))
-        Next i
-
-        For i = 1 To NODE Step 1
+            NODE = Val(substr(0))
             str = LineInput(4)
             substr = Split(str, ",")
-            x(i) = Val(substr(0))
-            y(i) = Val(substr(1))
-            z(i) = Val(substr(2))
-        Next i
+            NELM = Val(substr(0))
 
-        For i = 1 To NODE Step 1
             str = LineInput(4)
             substr = Split(str, ",")
-            jnb(i) = Val(substr(0))
-        Next i
+            nin = Val(substr(0))
 
-        For i = 1 To NODE Step 1
-            For j = 1 To jnb(i) Step 1
+            str = LineInput(4)
+            substr = Split(str, ",")
+            outerboundN = Val(substr(0))
+
+            str = LineInput(4)
+            substr = Split(str, ",")
+            innboundtotalN = Val(substr(0))
+
+            str = LineInput(4)
+            substr = Split(str, ",")
+            innerNodeN = Val(substr(0))
+
+            str = LineInput(4)
+            substr = Split(str, ",")
+            pointN = Val(substr(0))
+
+            str = LineInput(4)
+            substr = Split(str, ",")
+            totalN = Val(substr(0))
+
+            For i = 1 To NELM Step 1
                 str = LineInput(4)
                 substr = Split(str, ",")
-                nei(i, j) = Val(substr(0))
-            Next j
-        Next i
+                VVSQ(i, 1) = Val(substr(0))
+                VVSQ(i, 2) = Val(substr(1))
+                VVSQ(i, 3) = Val(substr(2))
+                VVSQ(i, 4) = Val(substr(3))
+            Next i
 
-        FileClose(4)
+            For i = 1 To NODE Step 1
+                str = LineInput(4)
+                substr = Split(str, ",")
+                x(i) = Val(substr(0))
+                y(i) = Val(substr(1))
+                z(i) = Val(substr(2))
+            Next i
+
+            For i = 1 To NODE Step 1
+                str = LineInput(4)
+                substr = Split(str, ",")
+                jnb(i) = Val(substr(0))
+            Next i
+
+            For i = 1 To NODE Step 1
+                For j = 1 To jnb(i) Step 1
+                    str = LineInput(4)
+                    substr = Split(str, ",")
+                    nei(i, j) = Val(substr(0))
+                Next j
+            Next i
+
+        Finally
+            ' A short or malformed file still frees file number 4.
+            FileClose(4)
+        End Try
     End Sub
 
 #Region " 滑鼠事件 - 游標點選"
@@ -276,14 +284,14 @@ Partial Public Class Form6
         Next i
         If nin <> 0 Then
             brush.Color = System.Drawing.Color.Gray
-            ' The loop starts at 2, so entry 1 of quaydepth_dki is not plotted here.
+            ' Layout line i is inner boundary i - 1, labelled with its number as the other steps do.
             For i = 2 To layoutline Step 1
                 For dki = 1 To quaydepth_dki(i)
-                    ppx = x_innBound(i, dki)
-                    ppy = y_innBound(i, dki)
+                    ppx = x_innBound(i - 1, dki)
+                    ppy = y_innBound(i - 1, dki)
                     g.FillEllipse(brush, ppx, ppy, dot, dot)
                     If plotYN = 1 Then
-                        g.DrawString(i + tmp, myfont, brush, ppx, ppy)
+                        g.DrawString(i - 1, myfont, brush, ppx, ppy)
                     End If
                 Next dki
             Next i

@@ -67,17 +67,18 @@ Partial Public Class Form6
             ym(ii) = y(ii + tmp)
             zm(ii) = z(ii + tmp)
         Next ii
+        ' The offshore edge follows the left side, and the right side follows the offshore edge.
         For ii = 1 To pseudoN1
             i = ii + pseudoN4
-            xm(ii) = x(i)
-            ym(ii) = y(i)
-            zm(ii) = z(i)
+            xm(i) = x(ii)
+            ym(i) = y(ii)
+            zm(i) = z(ii)
         Next ii
         For ii = 1 To pseudoN2
             i = ii + pseudoN1
-            xm(ii) = x(i)
-            ym(ii) = y(i)
-            zm(ii) = z(i)
+            xm(i + pseudoN4) = x(i)
+            ym(i + pseudoN4) = y(i)
+            zm(i + pseudoN4) = z(i)
         Next ii
 
 

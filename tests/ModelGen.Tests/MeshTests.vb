@@ -230,6 +230,12 @@ Public Class MeshTests
         Dim expected = {"0.2", "0.2", "0.5", "0.5"}.Concat(Enumerable.Repeat("0.8", harborE - 8)).Concat({"0.5", "0.5", "0.5", "0.2"})
         Assert.That(kr, [Is].EqualTo(expected))
         Assert.That(w.Where(Function(l) l.Contains(",FR(")).ToArray(), Has.Length.EqualTo(CInt(Box(model, "Elm_bed"))).And.All.StartWith("0.003,"))
+        ' The open boundary: the 6 left nodes back along y = crty, the 11 offshore nodes down x = 0,
+        ' then the 6 right nodes out along y = 0.
+        Dim pts = w.Select(Function(l) l.Split(","c)).Where(Function(p) p.Length = 3).Select(Function(p) $"{p(0)},{p(1)}").Take(23).ToArray()
+        Assert.That(pts, [Is].EqualTo({250, 200, 160, 120, 80, 40}.Select(Function(x) $"{x},300").
+            Concat(Enumerable.Range(0, 11).Select(Function(k) $"0,{300 - 30 * k}")).
+            Concat({40, 80, 120, 160, 200, 250}.Select(Function(x) $"{x},0"))))
     End Sub
 
     <Test>
