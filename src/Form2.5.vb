@@ -379,7 +379,7 @@ Partial Public Class Form2
         r2 = Depth(i, j + 1) + tx * (Depth(i + 1, j + 1) - Depth(i, j + 1))
 
         ' The result is kept as text with up to two decimals.
-        depth_xy = Format(r1 + ty * (r2 - r1), "####.##")
+        depth_xy = Format(r1 + ty * (r2 - r1), "0.##")
 
     End Sub
     Private Sub PlotContour()

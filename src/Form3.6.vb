@@ -390,9 +390,9 @@ Partial Public Class Form3
         ' Bilinear: along x on rows j and j + 1, then along y.
         r1 = Depth(i, j) + tx * (Depth(i + 1, j) - Depth(i, j))
         r2 = Depth(i, j + 1) + tx * (Depth(i + 1, j + 1) - Depth(i, j + 1))
-        ' Passing through the "###.##" string rounds the depth to two decimals. A value below 1 is
-        ' shown without a leading zero, for example .47.
-        depth_xy = Format(r1 + ty * (r2 - r1), "###.##")
+        ' Passing through the "0.##" string rounds the depth to two decimals; a depth of 0 gives
+        ' "0", which reads back as a number.
+        depth_xy = Format(r1 + ty * (r2 - r1), "0.##")
         tb_x.Text = Format(xc, "###0")
         tb_y.Text = Format(yc, "###0")
         tb_z.Text = Format(depth_xy, "###.##")
@@ -411,7 +411,7 @@ Partial Public Class Form3
         ty = yr_a / dyGrid
         r1 = Depth(i, j) + tx * (Depth(i + 1, j) - Depth(i, j))
         r2 = Depth(i, j + 1) + tx * (Depth(i + 1, j + 1) - Depth(i, j + 1))
-        depth_xy = Format(r1 + ty * (r2 - r1), "###.##")
+        depth_xy = Format(r1 + ty * (r2 - r1), "0.##")
         brush.Color = Color.Red
         myfont = New Font("Century", 10, FontStyle.Italic)
         ' dot stays at 3 after this call, and a later plot keeps it if the label answer is neither

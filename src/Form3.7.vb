@@ -29,7 +29,7 @@ Partial Public Class Form3
         r2 = Depth(i, j + 1) + tx * (Depth(i + 1, j + 1) - Depth(i, j + 1))
 
         ' To find the depth at the POSITION ( xr_a, yr_a )
-        depth_xy = Format(r1 + ty * (r2 - r1), "###.##")
+        depth_xy = Format(r1 + ty * (r2 - r1), "0.##")
 
         'Draw the depth value at the POSITION (xc, yc) and also a dot.
         brush.Color = Drawing.Color.Red

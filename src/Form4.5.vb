@@ -152,7 +152,7 @@ Partial Public Class Form4
         r1 = Depth(i, j) + tx * (Depth(i + 1, j) - Depth(i, j))
         r2 = Depth(i, j + 1) + tx * (Depth(i + 1, j + 1) - Depth(i, j + 1))
         ' The depth is rounded to two decimals.
-        depth_xy = Format(r1 + ty * (r2 - r1), "###.##")
+        depth_xy = Format(r1 + ty * (r2 - r1), "0.##")
         brush.Color = Color.Red() : myfont = New Font("Century", 10, FontStyle.Italic)
         g.DrawString(depth_xy, myfont, brush, xc, yc)
         g.FillEllipse(brush, xc, yc, dot, dot)

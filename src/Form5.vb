@@ -86,12 +86,15 @@ Public Class Form5
         str = Fname.Text
         ' Image.FromFile throws if the file is missing. The mesh files built from Mapname are
         ' relative paths.
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
         PictureBox1.Image = Image.FromFile(str)
 
         Mapname = Map.Text
         Dirname = Folder.Text
-        ' Integer.Parse throws on a blank or non-numeric entry. Values 1 to 5 pick the file-name
-        ' suffix (_surface, _bed, _board, _right, _left) used by every loader and by SquareSave.
+        ' A blank or non-numeric entry ends here, as Integer.Parse would throw. Values 1 to 5 pick
+        ' the file-name suffix (_surface, _bed, _board, _right, _left) used by every loader and by
+        ' SquareSave.
+        If Not Integer.TryParse(tb_Boundary.Text, Nothing) Then tb_command1.Text = "未輸入資料" : Exit Sub
         Boundary = Integer.Parse(tb_Boundary.Text)
         If Boundary = 1 Then
             tb_command1.Text = "選定自由水面"
@@ -247,9 +250,9 @@ Public Class Form5
                 pl(3) = pxc * pxc + pyc * pyc
 
                 ' Edge j runs from vertex j to vertex j Mod 3 + 1, matching the neighbour stored
-                ' in AD(i, j). p is the edge strictly longer than the other two.
+                ' in AD(i, j). p is the longest edge, the first of them where two or three tie.
                 For j = 1 To 3
-                    If pl(j) > pl(j Mod 3 + 1) And pl(j) > pl(((j + 1) Mod 3) + 1) Then
+                    If pl(j) >= pl(j Mod 3 + 1) And pl(j) >= pl(((j + 1) Mod 3) + 1) Then
                         p = j
                         Exit For
                     End If
@@ -379,6 +382,7 @@ Public Class Form5
                     ' slot 1 on the last edge. For a triangle, j = 3 gives 6 Mod 6 + 1 = 1.
                     x(NODE) = (x(VV(i, 2 * j - 1)) + x(VV(i, 2 * j Mod (2 * id(i)) + 1))) / 2
                     y(NODE) = (y(VV(i, 2 * j - 1)) + y(VV(i, 2 * j Mod (2 * id(i)) + 1))) / 2
+                    z(NODE) = (z(VV(i, 2 * j - 1)) + z(VV(i, 2 * j Mod (2 * id(i)) + 1))) / 2
                     If AD(i, j) <> 0 Then
                         jn = AD(i, j)
                         en = Quedge(jn, i)
@@ -392,21 +396,23 @@ Public Class Form5
 
             NODE += 1
             VV(i, 2 * id(i) + 1) = NODE
-            pxx = 0 : pyy = 0
+            pxx = 0 : pyy = 0 : zp = 0
 
             For k = 1 To id(i)
                 pxx += x(VV(i, 2 * k))
                 pyy += y(VV(i, 2 * k))
+                zp += z(VV(i, 2 * k))
             Next k
             ' This is the average of the edge midpoints, which for a triangle equals its centroid.
             ' Corners (0,0), (4,0), (0,4) give midpoints (2,0), (2,2), (0,2) and centre (4/3,
             ' 4/3).
             x(NODE) = pxx / id(i)
             y(NODE) = pyy / id(i)
+            z(NODE) = zp / id(i)
         Next i
 
         ' Only the surface (z = 0) and the bed (depth from the grid) set z here. For the other
-        ' selections z keeps the values already in the array.
+        ' selections the new nodes keep the z of their edge's or element's middle.
         For ii = 1 To NODE
             If Boundary = 1 Then
                 z(ii) = 0
@@ -875,13 +881,14 @@ L1:         Next k
 
         If nin <> 0 Then
             brush.Color = Color.Gray
+            ' Layout line i is inner boundary i - 1, labelled with its number as the other steps do.
             For i = 2 To layoutline
                 For dki = 1 To quaynode_dki(i)
-                    ppx = CInt(x_innBound(i, dki))
-                    ppy = CInt(y_innBound(i, dki))
+                    ppx = CInt(x_innBound(i - 1, dki))
+                    ppy = CInt(y_innBound(i - 1, dki))
                     g.FillEllipse(brush, ppx, ppy, dot, dot)
                     If plotYN = 1 Then
-                        g.DrawString(i + tmp, myfont, brush, ppx, ppy)
+                        g.DrawString(i - 1, myfont, brush, ppx, ppy)
                     End If
                 Next dki
             Next i
@@ -936,7 +943,7 @@ L1:         Next k
 
         r1 = Depth(i, j) + tx * (Depth(i + 1, j) - Depth(i, j))
         r2 = Depth(i, j + 1) + tx * (Depth(i + 1, j + 1) - Depth(i, j + 1))
-        depth_xy = Format((r1 + ty * (r2 - r1)), "###.##")
+        depth_xy = Format((r1 + ty * (r2 - r1)), "0.##")
 
         brush.Color = Color.Red
         myfont = New Font("Century", 10, FontStyle.Italic)
@@ -973,9 +980,9 @@ L1:         Next k
         ' Bilinear: along x on rows j and j + 1, then along y.
         r1 = Depth(i, j) + tx * (Depth(i + 1, j) - Depth(i, j))
         r2 = Depth(i, j + 1) + tx * (Depth(i + 1, j + 1) - Depth(i, j + 1))
-        ' Formatting with "###.##" rounds the depth to two decimals before it is stored back as a
-        ' Double.
-        depth_xy = Format((r1 + ty * (r2 - r1)), "###.##")
+        ' Formatting with "0.##" rounds the depth to two decimals before it is stored back as a
+        ' Double; a depth of 0 gives "0", not an empty string.
+        depth_xy = Format((r1 + ty * (r2 - r1)), "0.##")
 
     End Sub
 
@@ -1382,6 +1389,9 @@ L1:         Next k
             If Boundary = 2 Then
                 fname2 = Mapname & ".innerNode_bed"
             End If
+            If Boundary = 3 Then fname2 = Mapname & ".innerNode_board"
+            If Boundary = 4 Then fname2 = Mapname & ".innerNode_right"
+            If Boundary = 5 Then fname2 = Mapname & ".innerNode_left"
             FileOpen(2, fname2, OpenMode.Input)
             For j = 1 To innerNodeN
                 str = LineInput(2)
@@ -1398,6 +1408,9 @@ L1:         Next k
             If Boundary = 2 Then
                 fname2 = Mapname & ".innerNode_No_bed"
             End If
+            If Boundary = 3 Then fname2 = Mapname & ".innerNode_No_board"
+            If Boundary = 4 Then fname2 = Mapname & ".innerNode_No_right"
+            If Boundary = 5 Then fname2 = Mapname & ".innerNode_No_left"
             FileOpen(2, fname2, OpenMode.Input)
             For i = 1 To innerNodeN
                 str = LineInput(2)
@@ -1414,6 +1427,9 @@ L1:         Next k
             If Boundary = 2 Then
                 fname2 = Mapname & ".innerPoint_bed"
             End If
+            If Boundary = 3 Then fname2 = Mapname & ".innerPoint_board"
+            If Boundary = 4 Then fname2 = Mapname & ".innerPoint_right"
+            If Boundary = 5 Then fname2 = Mapname & ".innerPoint_left"
             FileOpen(2, fname2, OpenMode.Input)
             str = LineInput(2)
             substr = Split(str, ",")
@@ -1435,6 +1451,9 @@ L1:         Next k
             If Boundary = 2 Then
                 fname3 = Mapname & ".innerPoint_No_bed"
             End If
+            If Boundary = 3 Then fname3 = Mapname & ".innerPoint_No_board"
+            If Boundary = 4 Then fname3 = Mapname & ".innerPoint_No_right"
+            If Boundary = 5 Then fname3 = Mapname & ".innerPoint_No_left"
             FileOpen(3, fname3, OpenMode.Input)
             str = LineInput(3)
             substr = Split(str, ",")

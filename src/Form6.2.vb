@@ -13,6 +13,7 @@ Partial Public Class Form6
         a = Fname.Text
         ' Image.FromFile throws if the path is missing or is not an image. It keeps the file
         ' locked while the image is in use.
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
         PictureBox1.Image = Image.FromFile(a)
         Mapname = Map.Text
         Dirname = Folder.Text

@@ -236,7 +236,7 @@ Partial Public Class Form6
         r2 = Depth(i, j + 1) + tx * (Depth(i + 1, j + 1) - Depth(i, j + 1))
         ' Format returns text that is converted back into the Double, so the shown depth keeps at
         ' most two decimals.
-        depth_xy = Format(r1 + ty * (r2 - r1), "###.##")
+        depth_xy = Format(r1 + ty * (r2 - r1), "0.##")
         brush.Color = System.Drawing.Color.Red
         myfont = New Font("Century", 10, FontStyle.Italic)
 

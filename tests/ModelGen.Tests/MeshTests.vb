@@ -133,9 +133,19 @@ Public Class MeshTests
         Press(sq, "Any")
         ClickPicture(sq, 100, 130)
         Assert.That(Val(Box(sq, "tb_z")), [Is].EqualTo(GridDepth(100, 130)).Within(0.01))
+        ' A depth of 0, as at a shoreline, reads back as a number.
+        Dim grid = Lines(".grid")
+        IO.File.WriteAllLines(Map & ".grid", grid.Select(Function(l) String.Join(",", l.Split(","c).Select(Function(v, k) If(k = 2, "0", v)))))
+        ClickPicture(sq, 100, 130)
+        IO.File.WriteAllLines(Map & ".grid", grid)
+        Assert.That(Val(Box(sq, "tb_z")), [Is].EqualTo(0))
         Press(sq, "Plot")
         Press(sq, "EndSquare")
         Assert.That(sq.Visible, [Is].False)
+        ' Opened again, Enter on the emptied face box ends there.
+        Press(Menu, "Square")
+        Press(sq, "Eenter")
+        Assert.That(Box(sq, "tb_command1"), [Is].EqualTo("未輸入資料"))
     End Sub
 
     ''' <summary>One block of the .Model: its header, nodes, node lists ("node,element") and elements.</summary>
