@@ -312,21 +312,22 @@ L1:
                     ' Columns are interior only. crtx = 100, Nx = 4 gives x = 25, 50, 75.
                     ppx = crtx / Nx * j
                     tmp1 = 1
-                    ' x() and z() must hold at least Nx + 1 profile points, because k + 1 is read.
-                    For k = 1 To Nx
+                    ' Every side of the face's ring is tested, the last closing on the first node.
+                    For k = 1 To outerboundN
                         xtmp1 = x(k)
                         ztmp1 = z(k)
-                        xtmp2 = x(k + 1)
-                        ztmp2 = z(k + 1)
+                        xtmp2 = x(k Mod outerboundN + 1)
+                        ztmp2 = z(k Mod outerboundN + 1)
                         ' This is the same cross-product side test as the layout check, here
-                        ' against the x-z profile.
+                        ' against the x-z ring, which runs clockwise: a node left of (or on) a
+                        ' side lies outside the face. Only a node inside every side is kept.
                         If (ztmp1 - ppz) * (xtmp2 - ppx) <= (xtmp1 - ppx) * (ztmp2 - ppz) Then
                             tmp1 = 0
                             Exit For
                         End If
                         'end of grid point checking
                         check = 1
-                        For kp As Integer = 1 To Nx
+                        For kp As Integer = 1 To outerboundN
                             xtmp = x(kp)
                             ytmp = z(kp)
                             tmp2 = Math.Sqrt((xtmp - ppx) * (xtmp - ppx) + (ytmp - ppz) * (ytmp - ppz))
@@ -337,7 +338,7 @@ L1:
                         Next kp
                     Next k
 L5:
-                    If ppz <= 0.0 And tmp = 1 And tmp1 = 0 Then
+                    If ppz <= 0.0 And check = 1 And tmp1 = 1 Then
                         jnode += 1
                         brush.Color = Color.Blue
                         myfont = New Font("Century", 6, FontStyle.Italic)
@@ -367,19 +368,20 @@ L2:
                 ppz = -depStart / (Nzone + 1) * i
                 For j = 1 To Nx - 1
                     ppx = crtx / Nx * j
-                    'boundary checking
+                    'boundary checking: this ring runs counterclockwise, so a node right of (or on)
+                    'a side lies outside the face.
                     tmp1 = 1
-                    For k = 1 To Nx
+                    For k = 1 To outerboundN
                         xtmp1 = x(k)
                         ztmp1 = z(k)
-                        xtmp2 = x(k + 1)
-                        ztmp2 = z(k + 1)
-                        If (ztmp1 - ppz) * (xtmp2 - ppx) <= (xtmp1 - ppx) * (ztmp2 - ppz) Then
+                        xtmp2 = x(k Mod outerboundN + 1)
+                        ztmp2 = z(k Mod outerboundN + 1)
+                        If (ztmp1 - ppz) * (xtmp2 - ppx) >= (xtmp1 - ppx) * (ztmp2 - ppz) Then
                             tmp1 = 0
                             Exit For
                         End If
                         check = 1
-                        For kp As Integer = 1 To Nx
+                        For kp As Integer = 1 To outerboundN
                             xtmp = x(kp)
                             ytmp = z(kp)
                             tmp2 = Math.Sqrt((xtmp - ppx) * (xtmp - ppx) + (ytmp - ppz) * (ytmp - ppz))
@@ -390,7 +392,7 @@ L2:
                         Next kp
                     Next k
 L6:
-                    If ppz <= 0.0 And tmp = 1 And tmp1 = 0 Then
+                    If ppz <= 0.0 And check = 1 And tmp1 = 1 Then
                         jnode += 1
                         brush.Color = Color.Blue
                         myfont = New Font("Century", 6, FontStyle.Italic)

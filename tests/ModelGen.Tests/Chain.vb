@@ -90,12 +90,12 @@ Public Module Chain
     End Function
 
     ''' <summary>Step 2 for one face: Enter, boundary nodes, interior nodes, save.</summary>
-    Public Function Step2(face As Integer, Optional ny As String = "11") As Global.ModelGen.Form3
+    Public Function Step2(face As Integer, Optional ny As String = "11", Optional cutoff As String = "0.4") As Global.ModelGen.Form3
         Dim menu = Ui.Menu
         Press(menu, "NodeGen")
         Dim f = menu.Form_Node
         SetBoxes(f, "Fname", "h.png", "Map", Map, "Folder", "h", "tb_Boundary", CStr(face), "tb_Ny", ny, "tb_Nyb", ny,
-                 "tb_Nch", "4", "tb_Nzone", "2")
+                 "tb_Nch", "4", "tb_Nzone", "2", "tb_cutoff", cutoff)
         Press(f, "Eenter")
         Press(f, "BoundaryNode", "0")
         Press(f, "Innnode", "0")

@@ -160,6 +160,26 @@ Public Class NodeClickTests
     End Sub
 
     <Test>
+    Public Sub SideFacesGetInteriorNodesInsideTheirRing()
+        Step1()
+        For Each face In {"right", "left"}
+            Step2(If(face = "right", 4, 5), cutoff:="0.1")
+            ' The face lies in x-z: its ring runs along the surface, down to the bed and back.
+            Dim ring = Lines(".outerBound_" & face).Select(Function(l) l.Split(","c)).Select(Function(p) {Val(p(0)), Val(p(2))}).ToList()
+            Dim inner = Lines(".innerNode_" & face).Select(Function(l) l.Split(","c)).Select(Function(p) {Val(p(0)), Val(p(2))}).ToList()
+            Assert.That(inner, [Is].Not.Empty, face)
+            For Each q In inner
+                Dim crossings = 0
+                For k = 0 To ring.Count - 1
+                    Dim a = ring(k), b = ring((k + 1) Mod ring.Count)
+                    If (a(1) > q(1)) <> (b(1) > q(1)) AndAlso q(0) < a(0) + (q(1) - a(1)) * (b(0) - a(0)) / (b(1) - a(1)) Then crossings += 1
+                Next
+                Assert.That(crossings Mod 2, [Is].EqualTo(1), $"{face} {q(0)},{q(1)}")
+            Next
+        Next
+    End Sub
+
+    <Test>
     Public Sub AnEmptyAnswerEndsBoundaryNodeWithoutWriting()
         Step1()
         Dim f = Step2(1)
