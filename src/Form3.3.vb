@@ -470,9 +470,6 @@ Partial Public Class Form3
                     FileClose(2)
 
                 Next i
-                ' j holds the last offset assigned, which equals the inner node total when the
-                ' last boundary has at least one node.
-                innerboundtotalN = j
 
             End If                             '----- NIN>0 -----
                                                '-------------------------------------------------

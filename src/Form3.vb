@@ -118,7 +118,7 @@ Partial Public Class Form3
     Public procedure, xy_z As Double
     Public xgenten, ygenten, crtgx, crtgy, xcmin, xcmax, ycmin, ycmax As Integer
     Public tmp1, near, xx1, yy1, xx2, yy2, coastN, boundtotalN As Integer
-    Public innerboundtotalN, ppx, ppy, en, ppx1, ppy1, totalN, outerboundN As Integer
+    Public ppx, ppy, en, ppx1, ppy1, totalN, outerboundN As Integer
     Public pseudoN1, pseudoN2, harborN3, pseudoN4 As Integer
     Public innertotalN, Counter As Integer
     Public dki_inn, Boundary As Integer
