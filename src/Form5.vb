@@ -1566,11 +1566,9 @@ L1:         Next k
             str = LineInput(4)
             substr = Split(str, ",")
 
-            ' CInt rounds the triangle coordinates to whole pixels; midpoints and centres added
-            ' later keep their fractions.
-            x(i) = CInt(substr(0))
-            y(i) = CInt(substr(1))
-            z(i) = CInt(substr(2))
+            x(i) = Val(substr(0))
+            y(i) = Val(substr(1))
+            z(i) = Val(substr(2))
             fix(i) = substr(3)
         Next i
 

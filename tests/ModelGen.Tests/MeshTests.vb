@@ -259,3 +259,21 @@ Public Class MeshTests
         Assert.That(model.Visible, [Is].False)
     End Sub
 End Class
+
+''' <summary>Step 4 on the chart's surface meshed from 8 nodes up the offshore edge, 300 / 7 px apart.</summary>
+<TestFixture, Apartment(Threading.ApartmentState.STA)>
+Public Class QuadFractionTests
+    <Test>
+    Public Sub QuadsKeepTheTriangleNodesWithTheirFractions()
+        Step1()
+        Step2(1, "8")
+        Step3(1)
+        Step4(1)
+        Dim xy = Function(suffix As String, label As String) Lines(suffix).Select(Function(l) l.Split(","c)).Where(Function(p) p.Last() = label).
+            SelectMany(Function(p) {Val(p(0)), Val(p(1))}).ToList()
+        Dim tri = xy(".TriDATA_surface", "XYZ-Real")
+        Assert.That(tri, Has.Some.EqualTo(300 / 7 * 6).Within(0.000001))
+        ' The quads number the triangle nodes first, with their places as saved (to 0.001).
+        Assert.That(xy(".SquareData_surface", "XYZ").Take(tri.Count), [Is].EqualTo(tri).Within(0.0005))
+    End Sub
+End Class
