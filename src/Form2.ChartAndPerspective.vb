@@ -137,7 +137,7 @@ Partial Public Class Form2
             ' dxGrid becomes 595 / 3 ≈ 198.3, which spans the width exactly.
             dyGrid = crty / (NyGrid - 1)
             dxGrid = dyGrid * (x_length / y_length)
-            NxGrid = CInt(crtx \ dxGrid + 1)
+            NxGrid = crtx \ dxGrid + 1
             dxGrid = crtx / (NxGrid - 1)
             ReDim Depth(NxGrid, NyGrid)
             contourline = 0

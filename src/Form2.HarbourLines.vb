@@ -17,8 +17,8 @@ Partial Public Class Form2
             xc = e.X
             yc = e.Y
             pen.Width = 2
-            pen.Color = color.green
-            brush.color = color.black  '確定按鈕位置黑色
+            pen.Color = Color.Green
+            brush.Color = Color.Black  '確定按鈕位置黑色
             dot = 5
             Exit Sub
         End If   '確定按鈕操作
@@ -114,7 +114,7 @@ Partial Public Class Form2
             End If
         End If
         If proce_num = 3 Then
-            brush.Color = color.black  '產製地形圖黑色
+            brush.Color = Color.Black  '產製地形圖黑色
             g.FillEllipse(brush, e.X, e.Y, dot, dot)  '另起點之位置
 
             If MsgBox("滑鼠鍵入位置是否正確？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "結束詢問") <> MsgBoxResult.Yes Then
@@ -158,7 +158,7 @@ Partial Public Class Form2
         End If
         If proce_num = 4 Then
             pen.Width = 1
-            pen.Color = color.green
+            pen.Color = Color.Green
             g.DrawLine(pen, xc, yc, e.X, e.Y)
             dki += 1
             xc = e.X
@@ -169,12 +169,12 @@ Partial Public Class Form2
             ' with fewer than 10 points gets no depth label while drawing.
             If dki = 2 Then
                 str = contourline
-                brush.Color = Color.lightgray
+                brush.Color = Color.LightGray
                 g.DrawString(str, myfont, brush, xc, yc)  '地形等深線序號
             End If
             If dki = 10 Then
 
-                brush.Color = Color.brown
+                brush.Color = Color.Brown
                 g.DrawString(D, myfont, brush, xc, yc)  '標示等深線水深
             End If
 
@@ -195,7 +195,7 @@ Partial Public Class Form2
         End If
         If proce_num = 5 Then
             pen.Width = 1
-            pen.Color = color.green
+            pen.Color = Color.Green
             g.DrawLine(pen, xc, yc, e.X, e.Y)
             dki += 1
             xc = e.X
@@ -205,13 +205,13 @@ Partial Public Class Form2
 
             If dki = 2 Then
                 str = contourline
-                brush.Color = Color.lightgray
+                brush.Color = Color.LightGray
                 g.DrawString(str, myfont, brush, xc, yc)  '地形等深線序號
             End If
 
             If dki = 10 Then
 
-                brush.Color = Color.brown
+                brush.Color = Color.Brown
                 g.DrawString(D, myfont, brush, xc, yc)  '標示等深線水深
             End If
 
@@ -229,7 +229,7 @@ Partial Public Class Form2
         End If
         If proce_num = 6 Then
             pen.Width = 1
-            pen.Color = color.green
+            pen.Color = Color.Green
             g.DrawLine(pen, xc, yc, e.X, e.Y)
             dki += 1
             xc = e.X
@@ -238,12 +238,12 @@ Partial Public Class Form2
             y1 = yc * Yscale   '等深線作圖坐標
             If dki = 2 Then
                 str = contourline_renew
-                brush.Color = Color.lightgray
+                brush.Color = Color.LightGray
                 g.DrawString(str, myfont, brush, xc, yc)  '地形等深線序號
             End If
             If dki = 10 Then
 
-                brush.Color = Color.brown
+                brush.Color = Color.Brown
                 g.DrawString(D, myfont, brush, xc, yc)  '標示等深線水深
             End If
 
@@ -335,7 +335,7 @@ Partial Public Class Form2
                         ' On redraw the depth label goes at the fifth point, not the tenth as
                         ' while drawing.
                         If dki = 5 Then  '標示等深線水深
-                            brush.Color = Color.lightblue
+                            brush.Color = Color.LightBlue
                             g.DrawString(D, myfont, brush, xc, yc)
                         End If
                     Next

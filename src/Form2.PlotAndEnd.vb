@@ -53,14 +53,14 @@ Partial Public Class Form2
             For ix = 1 To NxGrid
                 xi = (ix - 1) * crtx / (NxGrid - 1)
                 brush.Color = Color.Gray
-                g.DrawString(ix, myfont, (brush), CSng(xi), CSng(0))
+                g.DrawString(ix, myfont, brush, CSng(xi), CSng(0))
             Next
 
             For iy = 1 To NyGrid
                 yi = (iy - 1) * crty / (NyGrid - 1)
                 brush.Color = Color.Gray
                 ' Row labels go at x = crtx, just past the right edge of the grid.
-                g.DrawString(iy, myfont, (brush), CSng(crtx), CSng(yi))
+                g.DrawString(iy, myfont, brush, CSng(crtx), CSng(yi))
             Next
 
             ' The larger font stays in use for the contour labels and node numbers drawn later.
@@ -122,12 +122,12 @@ Partial Public Class Form2
                     If dki = 2 Then
                         str = i
                         brush.Color = Color.LightGray
-                        g.DrawString(str, myfont, (brush), CSng(xc), CSng(yc))
+                        g.DrawString(str, myfont, brush, CSng(xc), CSng(yc))
                     End If
 
                     If dki = 10 Then
                         brush.Color = Color.LightBlue
-                        g.DrawString(D, myfont, (brush), CSng(xc), CSng(yc))
+                        g.DrawString(D, myfont, brush, CSng(xc), CSng(yc))
                     End If
                 Next dki
                 FileClose(2)
@@ -188,7 +188,7 @@ Partial Public Class Form2
                     g.FillEllipse(brush, ppx, ppy, dot, dot)
 
                     If plotYN = 1 Then
-                        g.DrawString(dki, myfont, (brush), CSng(ppx), CSng(ppy))
+                        g.DrawString(dki, myfont, brush, CSng(ppx), CSng(ppy))
                     End If
                 Next dki
             Next i
@@ -196,7 +196,7 @@ Partial Public Class Form2
 
     End Sub
 
-    Private Sub Endd_Click(SENDER As Object, e As EventArgs) Handles Endd.Click
+    Private Sub Endd_Click(sender As Object, e As EventArgs) Handles Endd.Click
         ' Frees file number 2 before the steps below run.
         FileClose(2)
 
@@ -233,7 +233,7 @@ Partial Public Class Form2
                 For iy = 1 To NyGrid
                     ' "####.##" keeps at most two decimals with no forced leading zero, e.g. 12.5
                     ' gives "12.5" and 0.25 gives ".25".
-                    D = Format(CDbl(Depth(ix, iy)), "####.##")
+                    D = Format(Depth(ix, iy), "####.##")
                     PrintLine(6, ix & "," & iy & "," & D & "," & "GridDepth")
                 Next iy
             Next ix

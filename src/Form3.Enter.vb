@@ -59,7 +59,7 @@ Partial Public Class Form3
         ' dy=10 and dx=15; with crtx=600 that gives Nx=41 and dx=600/40=15.
         Nx = crtx \ Math.Round(dx) + 1
         dx = crtx / (Nx - 1)
-        tb_Nx.Text = (Nx)
+        tb_Nx.Text = Nx
 
         ' This is the same derivation as for Nx and dx, using the Nyb spacing. Nyb must be at
         ' least 2.
@@ -67,7 +67,7 @@ Partial Public Class Form3
         dxb = dyb * (x_length / y_length)
         Nxb = crtx \ Math.Round(dxb) + 1
         dxb = crtx / (Nxb - 1)
-        tb_Nxb.Text = (Nxb)
+        tb_Nxb.Text = Nxb
 
         Nch1 = Nch + 1
         ' crty is split into Nch equal parts, so 400/8 gives 50. Nch=0 gives Infinity, not an

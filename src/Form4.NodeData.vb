@@ -81,10 +81,10 @@ Partial Public Class Form4
         ' Ny must be at least 2. The integer division below rounds dx to a whole number first.
         ' Example: crtx=300 and dx=12.5 give 300\12=25, so Nx=26 and dx becomes 300/25=12, with x
         ' nodes spaced evenly across crtx.
-        dy = CDbl(crty) / CDbl(Ny - 1)
+        dy = crty / (Ny - 1)
         dx = dy * (x_length / y_length)
         Nx = (crtx \ dx) + 1
-        dx = CDbl(crtx) / CDbl(Nx - 1)
+        dx = crtx / (Nx - 1)
 
         '岸壁法線の亜間数及び延長
         If layoutline > 1 Then

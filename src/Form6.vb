@@ -85,7 +85,7 @@ Partial Public Class Form6
     ''' Inside this class the name pi (VB ignores case) means this field, not the imported Math.PI,
     ''' because a class member takes precedence over an imported shared member.
     ''' </summary>
-    Public pi As Double = 3.141592653589793
+    Public pi As Double = Math.PI
     ''' <summary>
     ''' Field initializers run in declaration order, so pi must stay above this line. Moved below
     ''' it, pi2 would read an unset pi and become 0 instead of about 6.283185307179586.
