@@ -15,7 +15,7 @@ Public Class MeshTests
         Press(model, "CalcuData")
     End Sub
 
-    Private Shared Function Rows(suffix As String, label As String) As String()()
+    Friend Shared Function Rows(suffix As String, label As String) As String()()
         Return Lines(suffix).Select(Function(l) l.Split(","c)).Where(Function(p) p.Last() = label).ToArray()
     End Function
 
@@ -269,8 +269,7 @@ Public Class QuadFractionTests
         Step2(1, "8")
         Step3(1)
         Step4(1)
-        Dim xy = Function(suffix As String, label As String) Lines(suffix).Select(Function(l) l.Split(","c)).Where(Function(p) p.Last() = label).
-            SelectMany(Function(p) {Val(p(0)), Val(p(1))}).ToList()
+        Dim xy = Function(suffix As String, label As String) MeshTests.Rows(suffix, label).SelectMany(Function(p) {Val(p(0)), Val(p(1))}).ToList()
         Dim tri = xy(".TriDATA_surface", "XYZ-Real")
         Assert.That(tri, Has.Some.EqualTo(300 / 7 * 6).Within(0.000001))
         ' The quads number the triangle nodes first, with their places as saved (to 0.001).
